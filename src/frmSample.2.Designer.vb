@@ -1,0 +1,4 @@
+Partial Class frmSample
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmUserFields
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtUser14 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser15 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser16 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser17 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser18 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser19 As System.Windows.Forms.TextBox
+    Friend WithEvents txtUser20 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdExit As System.Windows.Forms.Button
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents lblHdr As System.Windows.Forms.Label
+    Friend WithEvents cmdDD1 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD5 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD4 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD3 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD2 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD10 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD9 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD8 As System.Windows.Forms.Button
+    Friend WithEvents cmdDD7 As System.Windows.Forms.Button
+    Friend WithEvents cmdM20 As System.Windows.Forms.Button
+    Friend WithEvents cmdM19 As System.Windows.Forms.Button
+    Friend WithEvents cmdM18 As System.Windows.Forms.Button
+    Friend WithEvents cmdM17 As System.Windows.Forms.Button
+    Friend WithEvents cmdM16 As System.Windows.Forms.Button
+    Friend WithEvents cmdM15 As System.Windows.Forms.Button
+    Friend WithEvents cmdM14 As System.Windows.Forms.Button
+    Friend WithEvents cmdM13 As System.Windows.Forms.Button
+    Friend WithEvents cmdM12 As System.Windows.Forms.Button
+    Friend WithEvents cmdM11 As System.Windows.Forms.Button
+    Friend WithEvents cmdM10 As System.Windows.Forms.Button
+    Friend WithEvents cmdM9 As System.Windows.Forms.Button
+    Friend WithEvents cmdM8 As System.Windows.Forms.Button
+    Friend WithEvents cmdM7 As System.Windows.Forms.Button
+    Friend WithEvents cmdM6 As System.Windows.Forms.Button
+    Friend WithEvents cmdM5 As System.Windows.Forms.Button
+    Friend WithEvents cmdM4 As System.Windows.Forms.Button
+    Friend WithEvents cmdM3 As System.Windows.Forms.Button
+    Friend WithEvents cmdM2 As System.Windows.Forms.Button
+    Friend WithEvents cmdM1 As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents chkMand1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand4 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand5 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand6 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand7 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand8 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkMand9 As System.Windows.Forms.CheckBox
+End Class
