@@ -1,0 +1,3 @@
+Public Class DragDropPanel
+    Inherits Panel
+End Class
