@@ -11,7 +11,7 @@ Partial Public Class Form1
 
 #Region "Retired Sample functions"
 
-    Private Sub UnRetireSamples()
+    Private Sub UnRetireSamples() Handles rbcmdUnretire.Click
         If grdSamples.Row < 0 Then
             ' Cell has not been selected.
         Else
@@ -201,7 +201,7 @@ Partial Public Class Form1
 
 #Region "Menu Functions"
 
-    Private Sub ViewArchive()
+    Private Sub ViewArchive() Handles rbcmdArchiveView.Click
         Dim objArchiveView As New frmArchiveView
         objArchiveView.ShowDialog()
     End Sub
@@ -222,7 +222,7 @@ Partial Public Class Form1
         EditSample(lngID)
     End Sub
 
-    Private Sub About()
+    Private Sub About() Handles rbcmdAbout.Click, rbcmdAboutHome.Click
         Dim objAbout As New frmAbout
         objAbout.ShowDialog()
     End Sub
@@ -254,7 +254,7 @@ Partial Public Class Form1
         ColourRows()
     End Sub
 
-    Private Sub Help()
+    Private Sub Help() Handles rbcmdHelp.Click, rbcmdHelpHome.Click
         Try
             System.Diagnostics.Process.Start(AppPath() & "\HelpFiles\index.htm")
         Catch ex As Exception
@@ -390,7 +390,7 @@ Partial Public Class Form1
         ' Set up the printer definitions.
         Dim PP As C1.Win.C1FlexGrid.GridPrinter = grdSamples.PrintParameters
 
-        If GetSetting(Application.ProductName, "Settings", "ReportPrinter", "x") <> "x" Then PP.PrintDocument.PrinterSettings.PrinterName = GetSetting(Application.ProductName, "Settings", "ReportPrinter", "x")
+        If GetReg("Settings", "ReportPrinter", "x") <> "x" Then PP.PrintDocument.PrinterSettings.PrinterName = GetReg("Settings", "ReportPrinter", "x")
 
         PP.PrintDocument.DefaultPageSettings.Landscape = True 'Since the report is so wide we set it to landscape.
         grdSamples.PrintGrid("System Report", C1.Win.C1FlexGrid.PrintGridFlags.FitToPageWidth, strSampleTitle, strFooterString)

@@ -68,12 +68,12 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub cmsSamplesEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesEdit.Click
+    Private Sub cmsSamplesEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesEdit.Click, rbcmdSamplesEdit.Click
         EditSample(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsSamplesSplit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesSplit.Click
+    Private Sub cmsSamplesSplit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesSplit.Click, rbcmdSamplesSplit.Click
         Try
             ' Only the first selected ID is split, and any exception is ignored.
             SplitSample(GetSelectedSampleIDs(0))
@@ -82,40 +82,40 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub cmsSamplesMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesMove.Click
+    Private Sub cmsSamplesMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesMove.Click, rbcmdSamplesMove.Click
         MoveSample(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub PrintLabelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesPrintLabel.Click
+    Private Sub PrintLabelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesPrintLabel.Click, rbcmdSamplesPrintLabel.Click
         PrintSamples(GetSelectedSampleIDs)
     End Sub
 
-    Private Sub cmsSamplesBookOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesBookOut.Click
+    Private Sub cmsSamplesBookOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesBookOut.Click, rbcmdSamplesBookOut.Click
         BookOut(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsSamplesBookIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesBookIn.Click
+    Private Sub cmsSamplesBookIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesBookIn.Click, rbcmdSamplesBookIn.Click
         BookIn(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsSamplesHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesHistory.Click
+    Private Sub cmsSamplesHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesHistory.Click, rbcmdSamplesHistory.Click
         ShowHistory(GetSelectedSampleIDs)
     End Sub
 
-    Private Sub cmsSamplesRetire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesRetire.Click
+    Private Sub cmsSamplesRetire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesRetire.Click, rbcmdSamplesRetire.Click
         RetireSample(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsSamplesDispose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesDispose.Click
+    Private Sub cmsSamplesDispose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesDispose.Click, rbcmdSamplesDispose.Click
         DisposeSamples(GetSelectedSampleIDs)
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsLocationsPrintLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsPrintLabel.Click
+    Private Sub cmsLocationsPrintLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsPrintLabel.Click, rbcmdLocationsPrintLabel.Click
         PrintLocationLabel()
     End Sub
 
@@ -132,7 +132,7 @@ Partial Public Class Form1
         NewSample()
     End Sub
 
-    Private Sub cmsLocationsNewLoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsNewLoc.Click
+    Private Sub cmsLocationsNewLoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsNewLoc.Click, rbcmdLocationsNew.Click
         AddLocation()
         'Just in case the currently selected location has gone....
         SetLastLocationCheck()
@@ -143,26 +143,26 @@ Partial Public Class Form1
         SetLastSampleCheck()
     End Sub
 
-    Private Sub cmsLocationsMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsMove.Click
+    Private Sub cmsLocationsMove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsMove.Click, rbcmdLocationsMove.Click
         MoveWholeLocation()
         SetLastLocationCheck()
         GetSearchFields()
     End Sub
 
-    Private Sub cmsLocationsRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsRename.Click
+    Private Sub cmsLocationsRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsRename.Click, rbcmdLocationsRename.Click
         RenameLocation()
         SetLastLocationCheck()
         GetSearchFields()
     End Sub
 
-    Private Sub cmsLocationsDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsDelete.Click
+    Private Sub cmsLocationsDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsDelete.Click, rbcmdLocationsDelete.Click
         DeleteLocation()
         SetLastLocationCheck()
         GetSearchFields()
     End Sub
 
 
-    Private Sub LogOffToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LogOffToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdLogOut.Click, rbcmdLogoutHome.Click
         LogOff(False)
     End Sub
 
@@ -185,13 +185,13 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub SystemSettings()
+    Private Sub SystemSettings() Handles rbcmdSettings.Click
         Dim frm As New frmAppSettings
         frm.ShowDialog()
         GetTimeOut()
     End Sub
 
-    Private Sub CompanyDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CompanyDetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdCompanyDetails.Click
         CompanyDetails()
     End Sub
 
@@ -212,28 +212,28 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub UsersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UsersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdUsers.Click
         Users()
         SetMenus()
     End Sub
 
-    Private Sub AddProjectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddProjectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdProjectsAdd.Click
         AddProject()
     End Sub
 
-    Private Sub EditProjectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditProjectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdProjectsEdit.Click
         EditProject()
     End Sub
 
-    Private Sub SampleTypesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SampleTypesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdSampleTypes.Click
         SampleTypes()
     End Sub
 
-    Private Sub OrderColumnsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OrderColumnsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdColumnOrder.Click
         OrderColumns()
     End Sub
 
-    Private Sub LabelSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbcmdLabelSetup.Click
         ' Label setup needs at least one sample to exist.
         If AreThereRecords("select id from samples;") = 0 Then
             MsgBox("You must add at least one sample before you can edit labels!", , "Cannot edit labels.")
@@ -279,7 +279,7 @@ Partial Public Class Form1
         PrintLocationLabel()
     End Sub
 
-    Private Sub cmsSamplesNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesNew.Click
+    Private Sub cmsSamplesNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsSamplesNew.Click, rbcmdSamplesNew.Click
         NewSample()
         SetLastSampleCheck()
     End Sub
@@ -315,7 +315,7 @@ Partial Public Class Form1
         MoveType = "Sample"
     End Sub
 
-    Private Sub cmsLocationsDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsDuplicate.Click
+    Private Sub cmsLocationsDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsLocationsDuplicate.Click, rbcmdLocationsDuplicate.Click
         DuplicateLocation()
         'Just in case the currently selected location has gone....
         SetLastLocationCheck()

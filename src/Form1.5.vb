@@ -212,8 +212,8 @@ Partial Public Class Form1
             tlpBox.Visible = False
             tlpBox.Controls.Clear()
 
-            imgFull = Image.FromFile(Application.StartupPath & "\icons\location_full.png")
-            imgEmpty = Image.FromFile(Application.StartupPath & "\icons\location_empty.png")
+            imgFull = Image.FromFile(Application.StartupPath & "/icons/location_full.png")
+            imgEmpty = Image.FromFile(Application.StartupPath & "/icons/location_empty.png")
             intPos = -1
             For intRow = 0 To intRows - 1
                 For intCol = 0 To intCols - 1
@@ -467,8 +467,8 @@ Partial Public Class Form1
             End If
         End If
 
-        imgLocFull = Image.FromFile(Application.StartupPath & "\icons\location_full.png")
-        imgLocEmpty = Image.FromFile(Application.StartupPath & "\icons\location_empty.png")
+        imgLocFull = Image.FromFile(Application.StartupPath & "/icons/location_full.png")
+        imgLocEmpty = Image.FromFile(Application.StartupPath & "/icons/location_empty.png")
 
         'All the source panels will become empty.
         'All the target panels will change to display the controls of the source panels. 

@@ -354,7 +354,7 @@ Partial Public Class Form1
 
             ' Grid view panels are reset to empty in place, without a full reload.
             If radGrid.Checked Then
-                Dim imgEmpty As Image = System.Drawing.Image.FromFile(Application.StartupPath & "\icons\location_empty.png")
+                Dim imgEmpty As Image = System.Drawing.Image.FromFile(Application.StartupPath & "/icons/location_empty.png")
                 For Each pnl As DragDropPanel In tlpBox.Controls
                     If pnl.SampleID = lngID Then
                         pnl.BackColor = DefaultBackColor

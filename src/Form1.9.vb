@@ -238,7 +238,7 @@ Partial Public Class Form1
     ''' nothing is selected. Disposed, already-retired and (unless retirein is set) booked-in
     ''' samples are skipped without a message.
     ''' </summary>
-    Private Sub RetireBatch()
+    Private Sub RetireBatch() Handles rbcmdBatchRetire.Click
         'Retire specified sample
         Dim lngSampleID As Long
         If grdSamples.Row < 0 Then
@@ -284,7 +284,7 @@ Partial Public Class Form1
     ''' Only one archive can run at a time. If the "Database" lock is already held, exit without a
     ''' message.
     ''' </summary>
-    Private Sub Archive()
+    Private Sub Archive() Handles rbcmdArchiveAdd.Click
         'Archive expired, retired or not at site for stated period of time
 
         'Lock archive functionality
@@ -338,7 +338,7 @@ Partial Public Class Form1
             Me.SetLastSampleCheck()
         End If
     End Sub
-    Private Sub CheckDatabase()
+    Private Sub CheckDatabase() Handles rbcmdDBCheck.Click
         Dim frm As New frmCheckDatabase
         frm.ShowDialog()
     End Sub
@@ -383,7 +383,7 @@ Partial Public Class Form1
     End Function
 #End Region
 #Region "Remove Lock"
-    Private Sub RemoveRecordLocks()
+    Private Sub RemoveRecordLocks() Handles rbcmdRemoveLocks.Click
         Dim f As New frmLocks
         f.ShowDialog()
     End Sub
@@ -512,7 +512,7 @@ Partial Public Class Form1
             ' handlers are removed and drop-target handlers are added so another sample can be
             ' dropped into it.
             If radGrid.Checked = True Then
-                Dim imgEmpty As Image = Image.FromFile(Application.StartupPath & "\icons\location_empty.png")
+                Dim imgEmpty As Image = Image.FromFile(Application.StartupPath & "/icons/location_empty.png")
                 For Each x As DragDropPanel In tlpBox.Controls
                     If x.SampleID = objsample.ID Then
                         x.BackColor = Control.DefaultBackColor
@@ -552,7 +552,7 @@ Partial Public Class Form1
     ''' samples are skipped without a message. Booked-in ones are also skipped without a message
     ''' unless disposein is set. Only lock failures are reported.
     ''' </summary>
-    Private Sub DisposeBatch()
+    Private Sub DisposeBatch() Handles rbcmdBatchDispose.Click
         'Dispose of specified sample
         Dim lngSampleID As Long
         If grdSamples.Row < 0 Then

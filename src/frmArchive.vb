@@ -167,8 +167,8 @@ Public Class frmArchive
         Dim dtHis As DataTable = getDataTable("select * from history where datetime<'" & _
               SqlDate(dpkDate.Value) & "' order by id;")
 
-        ' The MySQL path also stores its archive connection in MsSqlConnString.
-        MsSqlConnString = GetConnectionString(False, True)
+        ' Points MySqlConnString, which the MySQL DoSql reads, at the archive.
+        MySqlConnString = GetConnectionString(False, True)
         lblInfo.Text = "Copying history data...."
         For Each drHis In dtHis.Rows
             DoSql("insert into history (pid, samplenumber, project, batchnumber, actiontype, sampleaction, technician, datetime, checksum) values (" & _
@@ -185,7 +185,7 @@ Public Class frmArchive
         dtHis = Nothing
         lblInfo.Text = "Removing history data...."
 
-        MsSqlConnString = GetConnectionString(False, False)
+        MySqlConnString = GetConnectionString(False, False)
         DoSql("delete from history where datetime<'" & SqlDate(dpkDate.Value) & "';", False)
         lblInfo.Text = "Archive complete."
         MsgBox("Archive action complete.", MsgBoxStyle.OkCancel, "Archive complete")

@@ -117,6 +117,9 @@ Public Class frmAudit
 
         Next
 
+        ' The audit is no longer offered for sending to the portable (lblLocations lists open ones).
+        DoSql("update audits set status='Closed' where id=" & auditid & ";", False)
+
         pb.Visible = False
 
     End Sub

@@ -86,7 +86,7 @@ Public Class frmCompany
         If Changed = True Then
             If MsgBox("You have made changes." & vbCrLf & vbCrLf & _
                 "Do you want to save the changes?", _
-                MsgBoxStyle.YesNo, "Save changes?") = MsgBoxResult.Retry Then
+                MsgBoxStyle.YesNo, "Save changes?") = MsgBoxResult.Yes Then
                 e.Cancel = True
             End If
         End If

@@ -388,9 +388,9 @@ Public Class frmImportExport
                                 "Location " & Location & vbNewLine & _
                                 "Sub location ", "", "")
 
-                    ' Only a setting of exactly 1 adds the book-in history entry, while the IN
-                    ' branch above covers every non-zero value.
-                    If bookin = 1 Then
+                    ' Every non-zero setting books the sample IN above, so every non-zero setting
+                    ' records it (a Yes/No or bit setting reads as -1 on Access and SQL Server).
+                    If bookin <> 0 Then
                         AddHistory(SampleNumber, "Book in", "Sample automatically booked IN.", "", "")
                     End If
 

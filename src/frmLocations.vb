@@ -39,7 +39,7 @@ Public Class frmLocations
                 ' With several matches the last one wins; with none, no node is preselected.
                 If Dr("longlocation") = CurrentLocation Then RootNode = Node
             Else
-                Section = Col(Dr("parent"))
+                Section = Col(CStr(Dr("parent")))
                 Node = Section.Nodes.Add(Dr("location"))
                 Node.Tag = Dr("id")
                 Node.ImageIndex = Dr("locationtype")

@@ -25,8 +25,9 @@ Public Class frmPreview
             modForms.GetForm(Me)
             GetCompanyDetails()
             ' Every report layout is loaded from this folder under the program directory. A
-            ' missing xml file raises an exception, which the Catch below reports.
-            strReportsFolder = Application.StartupPath & "\reports\builtin\"
+            ' missing xml file raises an exception, which the Catch below reports. Path.Combine
+            ' keeps the path right on every platform; the application base is the exe's folder.
+            strReportsFolder = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "reports", "builtin") & IO.Path.DirectorySeparatorChar
 
             'reassign connection string to current one (for multiple datasources in report)
             C1Report1.DataSource.ConnectionString = GetConnectionString(False, False)

@@ -13,7 +13,7 @@ Public Class frmRetiredUsers
 
         Me.lstRetired.Items.Clear()
 
-        If DbType = "Access" Then tbl = GetDataTable("select username from users where deleted=true order by username;")
+        If DbType = "ACCESS" Then tbl = GetDataTable("select username from users where deleted=true order by username;")
         If DbType = "MSSQL" Then tbl = GetDataTable("select username from users where deleted=1 order by username;")
         If DbType = "MYSQL" Then tbl = GetDataTable("select username from users where deleted=1 order by username;")
 

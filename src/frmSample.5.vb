@@ -315,7 +315,7 @@ Partial Public Class frmSample
         Changed = True
     End Sub
 
-    Private Sub cboUser10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboUser10_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUser10.SelectedIndexChanged
         Changed = True
     End Sub
 
@@ -327,7 +327,7 @@ Partial Public Class frmSample
         Changed = True
     End Sub
 
-    Private Sub cboUser07_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboUser07_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUser07.SelectedIndexChanged
         Changed = True
     End Sub
 

@@ -92,7 +92,7 @@ Public Class frmSimulator
                 MsgBox("The sample scanned cannot be found!", MsgBoxStyle.OkOnly, "Cannot locate sample!")
                 Exit Sub
             Else
-                SampleNumber = GetField("select samplenumber from samples where externalref='" & SqlTxt(txtSample.Text) & "';", "samplenumber")
+                SampleNumber = GetField("select samplenumber from samples where externalref='" & SqlTxt(txtSample.Text) & "';", "samplenumber", "str")
             End If
 
         Else
@@ -153,7 +153,7 @@ Public Class frmSimulator
             ' "AB12".
             strSample = GetLeft(strSample, pos - 2)
             ' The stored location is saved next to the scanned one so the two can be compared.
-            sl = GetField("select location from samples where samplenumber='" & SqlTxt(strSample) & "';", "location") 'Get existing location
+            sl = GetField("select location from samples where samplenumber='" & SqlTxt(strSample) & "';", "location", "str") 'Get existing location
 
             ScanLoc = lstSamples.Items(i)
             ' Takes everything after the hyphen and its following space: for "AB12 - Room 1", 13 -

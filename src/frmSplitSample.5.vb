@@ -164,4 +164,155 @@ Partial Public Class frmSplitSample
         Next
         Return rtn
     End Function
+    ''' <summary>
+    ''' Generates the child samples from the original (parent = original sample number), then keeps,
+    ''' retires or disposes of the original. frmHistory cuts the linked sample number out of the two
+    ''' split history texts at fixed positions, so those texts must stay exactly as they are.
+    ''' </summary>
+    Private Sub cmdSplit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSplit.Click
+
+        Dim intSplit As Integer, intCount As Integer
+        Dim strParent As String = txtSampleNumber.Text
+        Dim strChild As String, strChildren As String = ""
+        Dim Sql As String = "", strReason As String = ""
+        Dim strSub As String, lngSub As Long
+        Dim bBox As Boolean = False
+
+        ' Validate the values
+        If Not IsNumeric(txtSplit.Text) OrElse Val(txtSplit.Text) < 1 Then
+            MsgBox("You must enter the number of samples to generate!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+            Exit Sub
+        End If
+        intSplit = CInt(txtSplit.Text)
+        If cboSampleTypes.Text = "" Or cboLocation.Text = "" Then
+            MsgBox("You must select a sample type and a location!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+            Exit Sub
+        End If
+        If Not CheckMandatory() Then
+            MsgBox("You must complete all the mandatory fields (shown in red)!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+            Exit Sub
+        End If
+        If Not (optKeepSample.Checked Or optRetireSample.Checked Or optDisposeSample.Checked) Then
+            MsgBox("You must choose what happens to the original sample!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+            Exit Sub
+        End If
+        If txtOMass.Text <> "" And Not IsNumeric(txtOMass.Text) Then
+            MsgBox("The mass of the original sample is not a number!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+            Exit Sub
+        End If
+        ' Only SQL databases track sub locations; a box (type 7) needs a free one per child.
+        If DbType = "MSSQL" Or DbType = "MYSQL" Then
+            bBox = (GetField("select locationtype from locations where longlocation='" & SqlTxt(cboLocation.Text) & "';", "locationtype", "int", False) = 7)
+            If bBox AndAlso GetFreeSubLocations(cboLocation.Text) < intSplit Then
+                MsgBox("There are not enough free sub locations in this location!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+                Exit Sub
+            End If
+        End If
+
+        ' A disposal needs a reason when reasons are set up, as Form1.DisposeSamples asks for one.
+        If optDisposeSample.Checked Then
+            If DbType = "ACCESS" Then Sql = "select id from reasons where [type]='disp';" Else Sql = "select id from reasons where type='disp';"
+            If AreThereRecords(Sql) > 0 Then
+                Dim frm As New frmDispose
+                frm.ShowDialog()
+                strReason = frm.Reason
+                If strReason = "" Then
+                    MsgBox("You must select a reason for Disposing of the original sample!", MsgBoxStyle.OkOnly, "Cannot split sample!")
+                    Exit Sub
+                End If
+            End If
+        End If
+
+        Dim Mass As String = "0"
+        If txtMass.Text.Length > 0 AndAlso IsNumeric(txtMass.Text) Then Mass = txtMass.Text
+        ' Access delimits dates with #
+        Dim D As String = "'"
+        If DbType = "ACCESS" Then D = "#"
+        Dim bChildIn As Boolean = CBool(GetField("select splitchildin from settings;", "splitchildin", "bln", False))
+
+        pBar.Maximum = intSplit + 1
+        pBar.Value = 0
+        pBar.Visible = True
+
+        For intCount = 1 To intSplit
+            strSub = ""
+            If bBox Then
+                lngSub = getNextFreeSubLocation(cboLocation.Text)
+                strSub = GetField("select xy from sublocations where id=" & lngSub & ";", "xy", "str", False)
+            End If
+
+            ' The samplenumber 'x' is a placeholder until the id is known (as frmSample adds samples).
+            Sql = "insert into samples (project, samplenumber, sampletype, batchnumber, externalref, mass, measurement, " & _
+                "introdatetime, location, "
+            If DbType <> "ACCESS" Then Sql &= "sublocation, "
+            Sql &= "bookinout, lastbookout, notes, reagent, parent, retired, disposed, " & _
+                "user01, user02, user03, user04, user05, user06, user07, user08, user09, user10, " & _
+                "user11, user12, user13, user14, user15, user16, user17, user18, user19, user20) values (" & _
+                "'" & SqlTxt(lblProject.Text) & "', 'x', '" & SqlTxt(cboSampleTypes.Text) & "', '" & SqlTxt(lblBatchNumber.Text) & "', '', " & _
+                Mass & ", '" & SqlTxt(cboMeasurement.Text) & "', " & D & SqlDate(Now) & D & ", '" & SqlTxt(cboLocation.Text) & "', "
+            If DbType <> "ACCESS" Then Sql &= "'" & SqlTxt(strSub) & "', "
+            Sql &= "'OUT', " & D & SqlDate(Now) & D & ", '" & SqlTxt(txtNotes.Text) & "', " & Val(txtReAgent.Text) & ", '" & SqlTxt(strParent) & "', 0, 0, " & _
+                "'" & SqlTxt(cboUser01.Text) & "', '" & SqlTxt(cboUser02.Text) & "', '" & SqlTxt(cboUser03.Text) & "', '" & SqlTxt(cboUser04.Text) & "', '" & SqlTxt(cboUser05.Text) & "', " & _
+                "'" & SqlTxt(cboUser06.Text) & "', '" & SqlTxt(cboUser07.Text) & "', '" & SqlTxt(cboUser08.Text) & "', '" & SqlTxt(cboUser09.Text) & "', '" & SqlTxt(cboUser10.Text) & "', " & _
+                "'" & SqlTxt(txtUser11.Text) & "', '" & SqlTxt(txtUser12.Text) & "', '" & SqlTxt(txtUser13.Text) & "', '" & SqlTxt(txtUser14.Text) & "', '" & SqlTxt(txtUser15.Text) & "', " & _
+                Val(txtUser16.Text) & ", " & Val(txtUser17.Text) & ", " & Val(txtUser18.Text)
+            If dpkUser19.Checked Then Sql &= ", " & D & SqlDate(dpkUser19.Value.ToShortDateString) & D Else Sql &= ", null"
+            If dpkUser20.Checked Then Sql &= ", " & D & SqlDate(dpkUser20.Value.ToShortDateString) & D Else Sql &= ", null"
+            Sql &= ");"
+            DoSql(Sql, False)
+
+            strChild = "S" & Format(LastID, "00000000")
+            DoSql("update samples set samplenumber='" & SqlTxt(strChild) & "' where id=" & LastID & ";", False)
+            If bBox Then DoSql("update sublocations set samplenumber='" & strChild & "' where id=" & lngSub & ";", False)
+
+            AddHistory(strChild, "Split", "Sample generated from parent " & strParent, "", "")
+            AddHistory(strParent, "Split", "Sample used to generate child: " & strChild, "", "")
+
+            If bChildIn Then
+                DoSql("update samples set bookinout='IN', lastbookin=" & D & SqlDate(Now) & D & " where samplenumber='" & SqlTxt(strChild) & "';", False)
+                AddHistory(strChild, "Book in", "Sample automatically booked IN", "", "")
+            End If
+
+            strChildren &= strChild & ","
+            pBar.Value += 1
+        Next
+
+        ' The original sample
+        If txtOMass.Text <> "" Then
+            DoSql("update samples set mass=" & txtOMass.Text & ", measurement='" & SqlTxt(cboOMeasurement.Text) & "' where id=" & SampleID & ";", False)
+            AddHistory(strParent, "Edit", "Mass after split " & txtOMass.Text & " " & cboOMeasurement.Text, "", "")
+        End If
+        If optRetireSample.Checked Then
+            DoSql("update samples set retired=1 where id=" & SampleID & ";", False)
+            AddHistory(strParent, "Retired", "Sample Retired", "", "")
+        End If
+        If optDisposeSample.Checked Then
+            DoSql("update samples set disposed=1, location='Dalritro / Disposed', sublocation='', mysamples='' where id=" & SampleID & ";", False)
+            If DbType = "MSSQL" Or DbType = "MYSQL" Then
+                DoSql("update sublocations set samplenumber=null where samplenumber='" & SqlTxt(strParent) & "';", False)
+            End If
+            If strReason = "" Then
+                AddHistory(strParent, "Disposed", "Sample Disposed", "", "")
+            Else
+                AddHistory(strParent, "Disposed", "Sample Disposed" & vbNewLine & "Reason: " & strReason, "", "")
+            End If
+        End If
+        If CBool(GetField("select splitoriginalin from settings;", "splitoriginalin", "bln", False)) Then
+            DoSql("update samples set bookinout='IN', lastbookin=" & D & SqlDate(Now) & D & " where id=" & SampleID & ";", False)
+            AddHistory(strParent, "Book in", "Sample automatically booked IN", "", "")
+        End If
+        pBar.Value += 1
+
+        ' Labels for the new samples
+        If MsgBox("The sample has been split." & vbCrLf & vbCrLf & "Do you want to print labels for the new samples?", MsgBoxStyle.YesNo, "Print labels?") = vbYes Then
+            Dim SelLabel As New frmLabelSelect : SelLabel.ShowDialog()
+            If SelectLabelName <> "" Then
+                PrintLabel(SelectLabelName, SelectLabelPrinter, strChildren, False)
+            End If
+        End If
+
+        Cancel = False
+        Me.Close()
+
+    End Sub
 End Class

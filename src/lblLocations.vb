@@ -245,7 +245,7 @@ Partial Public Class lblLocations
             ' Returning here leaves the files written so far on disk.
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Samples.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\samples.dnl")
         str = ""
 
         dt = GetDataTable("select * from columns;")
@@ -266,7 +266,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Columns.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\columns.dnl")
         str = ""
 
         dt = GetDataTable("select * from userfields;")
@@ -285,7 +285,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Userfields.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\userfields.dnl")
 
         'locations
         Dim strType As String = ""
@@ -324,7 +324,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Locations.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\locations.dnl")
 
         ' Access databases have no sublocations table, so no sublocations file is written for
         ' them. SendData and GetLocationNos make the same check.
@@ -357,7 +357,7 @@ Partial Public Class lblLocations
                 Application.DoEvents()
                 If ExitCompile = True Then Exit Sub
             Next
-            modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Sublocations.dnl")
+            modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\sublocations.dnl")
 
         End If
 
@@ -375,7 +375,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\ProjectUsers.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\projectusers.dnl")
 
         'settings
         str = ""
@@ -398,7 +398,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Settings.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\settings.dnl")
 
         'users
         str = ""
@@ -423,7 +423,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Users.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\users.dnl")
 
         'audits
         str = ""
@@ -443,7 +443,7 @@ Partial Public Class lblLocations
             Next
 
         End If
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Audits.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\audits.dnl")
 
         'reasons
         str = ""
@@ -460,7 +460,7 @@ Partial Public Class lblLocations
             Application.DoEvents()
             If ExitCompile = True Then Exit Sub
         Next
-        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\Reasons.dnl")
+        modFiles.SaveTextFile(str, Application.LocalUserAppDataPath & "\reasons.dnl")
 
         'projects
         str = ""
@@ -818,8 +818,8 @@ Partial Public Class lblLocations
         If chkSubs.Checked = False And chkAll.Checked = False Then
             If DbType <> "ACCESS" Then
                 intLocationNo += GetAgregate("select count(*) from sublocations where location ='" & SqlTxt(cboLocations.Text) & "';", False)
-                intSampleNo += GetAgregate("select count(*) from samples where location='" & SqlTxt(cboLocations.Text) & "';", False)
             End If
+            intSampleNo += GetAgregate("select count(*) from samples where location='" & SqlTxt(cboLocations.Text) & "';", False)
         End If
 
         If chkSubs.Checked = True And chkAll.Checked = False Then
@@ -837,8 +837,8 @@ Partial Public Class lblLocations
             intLocationNo += GetAgregate("select count(*) from locations;", False)
             If DbType <> "ACCESS" Then
                 intLocationNo += GetAgregate("select count(*) from sublocations;", False)
-                intSampleNo += GetAgregate("select count(*) from samples;", False)
             End If
+            intSampleNo += GetAgregate("select count(*) from samples;", False)
         End If
 
         ' A total of 0 formats as an empty string with this pattern.

@@ -1122,6 +1122,7 @@ Module modADO
             CreateField("history", "actiontype", "varchar(25)")
             CreateField("history", "sampleaction", "varchar(MAX)")
             CreateField("history", "technician", "varchar(20)")
+            CreateField("history", "datetime", "datetime")
             CreateField("history", "checksum", "varchar(12)")
 
             MsSqlConnString = GetConnectionString()
@@ -1151,7 +1152,7 @@ Module modADO
         DoSql("DELETE FROM samplelinks", False)
         DoSql("DELETE FROM batchlinks", False)
         DoSql("DELETE FROM samples", False)
-        DoSql("DELETE FROM sampleTypes", False)
+        DoSql("DELETE FROM sampletypes", False)
         DoSql("DELETE FROM alerts", False)
         DoSql("DELETE FROM auditdata", False)
         DoSql("DELETE FROM audits", False)
@@ -1160,9 +1161,9 @@ Module modADO
         DoSql("DELETE FROM columns", False)
         DoSql("DELETE FROM labelelements", False)
         DoSql("DELETE FROM labels", False)
-        DoSql("DELETE FROM subLocations", False)
+        DoSql("DELETE FROM sublocations", False)
         DoSql("DELETE FROM locations", False)
-        DoSql("DELETE FROM locationTypes", False)
+        DoSql("DELETE FROM locationtypes", False)
         DoSql("DELETE FROM locks", False)
         DoSql("DELETE FROM settings", False)
         DoSql("DELETE FROM uploaddata", False)
@@ -1289,11 +1290,12 @@ Module modADO
                     ' SQL Server accepts.
                     strSql = "IF NOT EXISTS(SELECT * FROM sys.columns WHERE Name = N'" & strFieldName.ToLower & "' AND Object_ID = Object_ID(N'[dbo].[" & strTableName.ToLower & "]')) BEGIN ALTER TABLE dbo." & strTableName.ToLower & " ADD " & strFieldName.ToLower & " " & strFieldSpec.ToLower & "; END"
                 Case "MYSQL"
-                    ' varchar(MAX) is SQL Server syntax, so on MySQL it becomes varchar(20000).
-                    ' Examples are history.SampleAction in the build and Searches.Search and
+                    ' varchar(MAX) is SQL Server syntax, so on MySQL it becomes text (a
+                    ' varchar(20000) is too long for a utf8mb4 column). Examples are
+                    ' history.SampleAction in the build and Searches.Search and
                     ' SubsReport.Location in DoUpdates230.
                     If InStr(strFieldSpec, "varchar(MAX)") > 0 Then
-                        strFieldSpec = Replace(strFieldSpec, "varchar(MAX)", "varchar(20000)")
+                        strFieldSpec = Replace(strFieldSpec, "varchar(MAX)", "text")
                     End If
                     strSql = "ALTER TABLE " & strTableName.ToLower & " ADD " & strFieldName.ToLower & " " & strFieldSpec & ";"
                 Case Else

@@ -24,7 +24,7 @@ Module modHistory
         ' LastID must still be the id of the row just inserted, so this update has to follow the
         ' insert directly. The checksum uses project and batch from the samples row, not the
         ' arguments passed in.
-        DoSql("update history set checksum='" & GetLeft(DownCode(Encode(LastID & dr("project") & dr("BatchNumber") & sam & ActionType & act & CurrentUser & SqlDateTime(dte)), 456, False), 10) & "' where id=" & LastID & ";", False)
+        DoSql("update history set checksum='" & GetLeft(DownCode(Encode(LastID & dr("project") & dr("BatchNumber") & sam & ActionType & act & CurrentUser & SqlDateTime(dte), 456, False)), 10) & "' where id=" & LastID & ";", False)
         dr = Nothing
     End Sub
 
@@ -38,7 +38,7 @@ Module modHistory
         If modADO.DbType = "ACCESS" Then DoSql("insert into history (project, batchnumber, samplenumber, actiontype, sampleaction, technician, [datetime]) values ('" & SqlTxt(dr("project")) & "', '" & SqlTxt(dr("batchnumber")) & "', '" & SqlTxt(sam) & "', '" & SqlTxt(ActionType) & "', '" & SqlTxt(act) & "', '" & SqlTxt(tech) & "', #" & SqlDateTime(dte) & "#);", False)
         If modADO.DbType = "MSSQL" Then DoSql("insert into history (project, batchnumber, samplenumber, actiontype, sampleaction, technician, datetime) values ('" & SqlTxt(dr("project")) & "', '" & SqlTxt(dr("batchnumber")) & "', '" & SqlTxt(sam) & "', '" & SqlTxt(ActionType) & "', '" & SqlTxt(act) & "', '" & SqlTxt(tech) & "', '" & SqlDateTime(dte) & "');", False)
         If modADO.DbType = "MYSQL" Then DoSql("insert into history (project, batchnumber, samplenumber, actiontype, sampleaction, technician, datetime) values ('" & SqlTxt(dr("project")) & "', '" & SqlTxt(dr("batchnumber")) & "', '" & SqlTxt(sam) & "', '" & SqlTxt(ActionType) & "', '" & SqlTxt(act) & "', '" & SqlTxt(tech) & "', '" & SqlDateTime(dte) & "');", False)
-        DoSql("update history set checksum='" & GetLeft(DownCode(Encode(LastID & dr("project") & dr("BatchNumber") & sam & ActionType & act & tech & SqlDateTime(dte)), 456, False), 10) & "' where id=" & LastID & ";", False)
+        DoSql("update history set checksum='" & GetLeft(DownCode(Encode(LastID & dr("project") & dr("BatchNumber") & sam & ActionType & act & tech & SqlDateTime(dte), 456, False)), 10) & "' where id=" & LastID & ";", False)
         dr = Nothing
     End Sub
 

@@ -46,7 +46,7 @@ Module modLocations
 
         Try
             With lrgImages
-                strAppFolder = Application.StartupPath & "\icons\locationtypes\default\"
+                strAppFolder = Application.StartupPath & "/icons/locationtypes/default/"
                 .Images.Clear()
 
                 ' Image.FromFile keeps each file open for as long as its image is alive.

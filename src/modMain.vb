@@ -43,6 +43,14 @@ Module modMain
     ''' Builds the main window, hides the config and admin ribbon groups, then blocks in
     ''' Application.Run until that window closes.
     ''' </summary>
+    ''' <summary>
+    ''' The program's start (StartupObject VelvaTia.modMain): runs StartApp.
+    ''' </summary>
+    <STAThread()>
+    Public Sub Main()
+        StartApp()
+    End Sub
+
     Public Sub StartApp()
         Dim frm As New Form1
 

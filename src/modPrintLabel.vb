@@ -121,7 +121,7 @@ Module modPrintLabel
     ''' </summary>
     Private Sub PrintSampleLabel(ByVal sender As Object, ByVal ppea As System.Drawing.Printing.PrintPageEventArgs)
         Dim bc As New IDAutomation.Windows.Forms.DataMatrixBarcode.DataMatrixBarcode
-        Dim bco As Metafile
+        Dim bco As Image
         Dim FontBc As Font
         Dim GrDr As Graphics
 
@@ -162,17 +162,17 @@ Module modPrintLabel
 
                     ' An element whose stored position is 0,0 is treated as absent, so nothing can
                     ' be placed at the exact origin.
-                    If Not (bc1x = 0 And bc1y = 0) Then GrDr.DrawImage(bco, bc1x + OffsetH, bc1y + OffsetV - v)
-                    If Not (bc2x = 0 And bc2y = 0) Then GrDr.DrawImage(bco, bc2x + OffsetH, bc2y + OffsetV - v)
-                    If Not (hrx = 0 And hry = 0) Then GrDr.DrawString(Sn, FontBc, Brushes.Black, hrx + OffsetH, hry + OffsetV - v)
-                    If Not (bnx = 0 And bny = 0) Then GrDr.DrawString(Bn, FontBc, Brushes.Black, bnx + OffsetH, bny + OffsetV - v)
-                    If Not (ufx = 0 And ufy = 0) Then GrDr.DrawString(Uf, FontBc, Brushes.Black, ufx + OffsetH, ufy + OffsetV - v)
+                    If Not (bc1x = 0 And bc1y = 0) Then DrawPicture(GrDr, bco, bc1x + OffsetH, bc1y + OffsetV - v)
+                    If Not (bc2x = 0 And bc2y = 0) Then DrawPicture(GrDr, bco, bc2x + OffsetH, bc2y + OffsetV - v)
+                    If Not (hrx = 0 And hry = 0) Then DrawLabelText(GrDr, Sn, FontBc, hrx + OffsetH, hry + OffsetV - v)
+                    If Not (bnx = 0 And bny = 0) Then DrawLabelText(GrDr, Bn, FontBc, bnx + OffsetH, bny + OffsetV - v)
+                    If Not (ufx = 0 And ufy = 0) Then DrawLabelText(GrDr, Uf, FontBc, ufx + OffsetH, ufy + OffsetV - v)
                 Else
-                    If Not (bc1x = 0 And bc1y = 0) Then GrDr.DrawImage(bco, bc1x + k, bc1y + OffsetV)
-                    If Not (bc2x = 0 And bc2y = 0) Then GrDr.DrawImage(bco, bc2x + k, bc2y + OffsetV)
-                    If Not (hrx = 0 And hry = 0) Then GrDr.DrawString(Sn, FontBc, Brushes.Black, hrx + k, hry + OffsetV)
-                    If Not (bnx = 0 And bny = 0) Then GrDr.DrawString(Bn, FontBc, Brushes.Black, bnx + k, bny + OffsetV)
-                    If Not (ufx = 0 And ufy = 0) Then GrDr.DrawString(Uf, FontBc, Brushes.Black, ufx + k, ufy + OffsetV)
+                    If Not (bc1x = 0 And bc1y = 0) Then DrawPicture(GrDr, bco, bc1x + k, bc1y + OffsetV)
+                    If Not (bc2x = 0 And bc2y = 0) Then DrawPicture(GrDr, bco, bc2x + k, bc2y + OffsetV)
+                    If Not (hrx = 0 And hry = 0) Then DrawLabelText(GrDr, Sn, FontBc, hrx + k, hry + OffsetV)
+                    If Not (bnx = 0 And bny = 0) Then DrawLabelText(GrDr, Bn, FontBc, bnx + k, bny + OffsetV)
+                    If Not (ufx = 0 And ufy = 0) Then DrawLabelText(GrDr, Uf, FontBc, ufx + k, ufy + OffsetV)
                 End If
                 AddHistory(Sn, "Label", "Label Printed", "", "")
             End If
@@ -251,7 +251,7 @@ Module modPrintLabel
     End Sub
     Private Sub PrintLocationLabel(ByVal sender As Object, ByVal ppea As System.Drawing.Printing.PrintPageEventArgs)
         Dim bc As New IDAutomation.Windows.Forms.DataMatrixBarcode.DataMatrixBarcode
-        Dim bco As Metafile
+        Dim bco As Image
         Dim FontBc As Font
         Dim GrDr As Graphics
 
@@ -278,10 +278,10 @@ Module modPrintLabel
         Dim k As Integer
         k = OffsetH
 
-        If Not (bc1x = 0 And bc1y = 0) Then GrDr.DrawImage(bco, bc1x + k, bc1y + OffsetV)
-        If Not (bc2x = 0 And bc2y = 0) Then GrDr.DrawImage(bco, bc2x + k, bc2y + OffsetV)
-        If Not (hrx = 0 And hry = 0) Then GrDr.DrawString(LcID, FontBc, Brushes.Black, hrx + k, hry + OffsetV)
-        If Not (bnx = 0 And bny = 0) Then GrDr.DrawString(LnLc, FontBc, Brushes.Black, bnx + k, bny + OffsetV)
+        If Not (bc1x = 0 And bc1y = 0) Then DrawPicture(GrDr, bco, bc1x + k, bc1y + OffsetV)
+        If Not (bc2x = 0 And bc2y = 0) Then DrawPicture(GrDr, bco, bc2x + k, bc2y + OffsetV)
+        If Not (hrx = 0 And hry = 0) Then DrawLabelText(GrDr, LcID, FontBc, hrx + k, hry + OffsetV)
+        If Not (bnx = 0 And bny = 0) Then DrawLabelText(GrDr, LnLc, FontBc, bnx + k, bny + OffsetV)
     End Sub
     Private Sub GetLocationDetails(ByVal loc As String)
         LcID = loc

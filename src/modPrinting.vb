@@ -209,8 +209,8 @@ Module modPrinting
 
                                 If eledr("rotation") = 90 Then bc.RotationAngle = CType(1, Barcode.RotationAngles)
 
-                                Dim mBarcode As Metafile = bc.Picture
-                                g.DrawImage(mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
+                                Dim mBarcode As Image = bc.Picture
+                                DrawPicture(g, mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
 
                             Case "Matrix"
 
@@ -224,8 +224,8 @@ Module modPrinting
 
                                 If eledr("rotation") = 90 Then Matrix.RotationAngle = CType(1, DataMatrixBarcode.DataMatrixBarcode.RotationAngles)
 
-                                Dim mBarcode As Metafile = Matrix.Picture
-                                g.DrawImage(mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
+                                Dim mBarcode As Image = Matrix.Picture
+                                DrawPicture(g, mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
 
 
                             Case "Label"
@@ -240,8 +240,8 @@ Module modPrinting
 
                                 ' This is measured before the test text replaces the value, so a
                                 ' rotated test label is placed by the real value's height.
-                                iWidth = g.MeasureString(ElementText, SampleFont).Width
-                                iHeight = g.MeasureString(ElementText, SampleFont).Height
+                                iWidth = LabelTextSize(ElementText, SampleFont).Width
+                                iHeight = LabelTextSize(ElementText, SampleFont).Height
 
                                 If TestPrint = True Then ElementText = "Test Label"
 
@@ -257,7 +257,7 @@ Module modPrinting
 
                                     g.RotateTransform(90)
 
-                                    g.DrawString(ElementText.ToString, SampleFont, Brushes.Black, PrintX, PrintY)
+                                    DrawLabelText(g, ElementText.ToString, SampleFont, PrintX, PrintY)
 
                                     ' This undoes the rotation so later elements on the page are
                                     ' drawn unrotated.
@@ -265,7 +265,7 @@ Module modPrinting
 
                                 Else
 
-                                    g.DrawString(ElementText.ToString, SampleFont, Brushes.Black, PrintX, PrintY)
+                                    DrawLabelText(g, ElementText.ToString, SampleFont, PrintX, PrintY)
 
                                 End If
 
@@ -299,5 +299,49 @@ Module modPrinting
 
     End Sub
 
+
+    ''' <summary>
+    ''' Draws a barcode picture at its own physical size, in millimetres (the PageUnit of the label
+    ''' pages). Mono's libgdiplus would take the picture's pixels for page units.
+    ''' </summary>
+    Friend Sub DrawPicture(g As Graphics, pic As Image, x As Single, y As Single)
+        g.DrawImage(pic, x, y, CSng(pic.Width / pic.HorizontalResolution * 25.4), CSng(pic.Height / pic.VerticalResolution * 25.4))
+    End Sub
+
+    ''' <summary>
+    ''' Draws label text as a filled outline at the font's size, in the page units of the label
+    ''' pages (millimetres). Mono's libgdiplus DrawString and MeasureString ignore PageUnit and
+    ''' would give 96-dpi pixels where millimetres are meant.
+    ''' </summary>
+    Friend Sub DrawLabelText(g As Graphics, s As String, fnt As Font, x As Single, y As Single)
+        Using p As New Drawing2D.GraphicsPath
+            p.AddString(s, fnt.FontFamily, fnt.Style, fnt.SizeInPoints * 25.4F / 72, New PointF(x, y), StringFormat.GenericDefault)
+            g.FillPath(Brushes.Black, p)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Width and height, in millimetres, of label text drawn by DrawLabelText.
+    ''' </summary>
+    Friend Function LabelTextSize(s As String, fnt As Font) As SizeF
+        Using p As New Drawing2D.GraphicsPath
+            p.AddString(s, fnt.FontFamily, fnt.Style, fnt.SizeInPoints * 25.4F / 72, New PointF(0, 0), StringFormat.GenericDefault)
+            Dim b As RectangleF = p.GetBounds()
+            Return New SizeF(b.Right, b.Bottom)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Draws page 1 of a label job on g as PrintSampleElements draws it for the printer, for
+    ''' checking label output where no printer is installed (Mono's PrintDocument needs one).
+    ''' </summary>
+    Friend Sub DrawLabelPage(LabelName As String, SampleNumbers As String, bTestPrint As Boolean, g As Graphics)
+        PrintLabelName = LabelName
+        SampleList = Split(SampleNumbers, ",")
+        If bTestPrint Then NumSamples = 1 Else NumSamples = UBound(SampleList)
+        Counter = 0
+        TestPrint = bTestPrint
+        PrintSampleElements(Nothing, New PrintPageEventArgs(g, Rectangle.Empty, Rectangle.Empty, Nothing))
+    End Sub
 
 End Module

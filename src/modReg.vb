@@ -29,7 +29,7 @@ Module modReg
         Dim Path As String = Application.LocalUserAppDataPath & "\" & Subkey & Key & ".enc"
         Dim SW As New IO.StreamWriter(Path)
 
-        SW.WriteLine(Encode(Val, 456, False))
+        SW.Write(Encode(Val, 456, False) & vbCrLf)
 
         SW.Close()
 
@@ -51,7 +51,7 @@ Module modReg
         str = SR.ReadToEnd
         SR.Close()
 
-        ' WriteLine added a CR LF after the value, so the last two characters are dropped before
+        ' SaveReg wrote a CR LF after the value, so the last two characters are dropped before
         ' decoding. For an empty file Len-2 is -2, and GetLeft turns that into "".
         str = GetLeft(str, Len(str) - 2)
         str = Decode(str, 456, False)

@@ -1,0 +1,258 @@
+Imports System.Linq
+Imports System.Reflection
+Imports VelvaTia
+
+''' <summary>
+''' Set-up shared by the sample and admin job tests: a copy of the demo template, DbType and the
+''' Access connection string set behind the licence check, user ADMIN, and a timer that answers
+''' the modal dialogs (queued per form type) and message boxes (with Answer) the jobs show.
+''' </summary>
+Public MustInherit Class JobTest
+    Implements IDisposable
+
+    Protected ReadOnly db As String = Path.Combine(Path.GetTempPath(), "vt-jobs-" & Guid.NewGuid().ToString("N") & ".mdb")
+    Protected Answer As DialogResult = DialogResult.Yes
+    Protected ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New List(Of Func(Of Form, Boolean))
+    Private WithEvents tmr As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "DalritroDemo.mdb"), db)
+        modADO.DbType = "ACCESS"
+        modADO.AccessConnString = modADO.AccessConnection & db & modADO.AccessPassword
+        modMain.CurrentUser = "ADMIN"
+        tmr.Start()
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        tmr.Stop()
+        Try
+            File.Delete(db)
+        Catch
+        End Try
+    End Sub
+
+    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible Then Continue For
+            If f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
+                Messages.Add(f.Text)
+                f.DialogResult = Answer
+                Exit Sub
+            End If
+            For Each a As Func(Of Form, Boolean) In answers.ToList()
+                If a(f) Then
+                    answers.Remove(a)
+                    Exit Sub
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Answers the next visible form of type T.</summary>
+    Protected Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
+        answers.Add(Function(f As Form) As Boolean
+                        If Not TypeOf f Is T Then Return False
+                        act(DirectCast(f, T))
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Answers the next frmInput with this text.</summary>
+    Protected Sub Input(ByVal text As String)
+        OnDialog(Of frmInput)(Sub(d)
+                                  d.txtInput.Text = text
+                                  d.cmdOK.PerformClick()
+                              End Sub)
+    End Sub
+
+    '''<summary>Answers the next InputBox (a plain Form with a text box on Mono) with this text.</summary>
+    Protected Sub OnInputBox(ByVal text As String)
+        answers.Add(Function(f As Form) As Boolean
+                        If f.GetType() IsNot GetType(Form) Then Return False
+                        f.Controls.OfType(Of TextBox)().First().Text = text
+                        f.DialogResult = DialogResult.OK
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Calls a member of a form by name; handlers get (Nothing, EventArgs.Empty).</summary>
+    Protected Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim m As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If m.GetParameters().Length = 2 AndAlso args.Length = 0 Then args = New Object() {Nothing, EventArgs.Empty}
+        Dim r As Object = m.Invoke(target, If(m.GetParameters().Length = 0, Nothing, args))
+        Application.DoEvents()
+        Return r
+    End Function
+
+    Protected Shared Function Field(ByVal sql As String, ByVal fld As String) As String
+        Return modADO.GetField(sql, fld, "str", True)
+    End Function
+
+    Protected Shared Function Flag(ByVal sql As String, ByVal fld As String) As Boolean
+        Return CBool(modADO.GetField(sql, fld, "bln", True))
+    End Function
+
+    Protected Shared Function Count(ByVal sql As String) As Long
+        Return modADO.AreThereRecords(sql)
+    End Function
+
+    ''' <summary>A project the ADMIN may use, with the default columns and 20 user fields.</summary>
+    Protected Shared Function AddProject(ByVal title As String) As Integer
+        modADO.DoSql("insert into projects (projecttitle) values ('" & title & "');", True)
+        Dim id As Integer = CInt(modADO.LastID)
+        modADO.DoSql("insert into projectusers (username, project) values ('ADMIN', '" & title & "');", True)
+        modADO.DoSql("insert into columns (colcaption, colname, colorder, colshow, projectid) select colcaption, colname, colorder, colshow, " & id & " from defaultcolumns;", True)
+        For i As Integer = 1 To 20
+            modADO.DoSql("insert into userfields (fieldname, fieldtext, mandatory, projectid) values ('User" & Format(i, "00") & "', 'User Field " & Format(i, "00") & "', 0, " & id & ");", True)
+        Next
+        Return id
+    End Function
+
+    ''' <summary>A sample numbered as the program numbers them; returns its id.</summary>
+    Protected Shared Function NewSample(ByVal project As String, Optional ByVal bookInOut As String = "OUT") As Long
+        modADO.DoSql("insert into samples (project, batchnumber, sampletype, externalref, mass, measurement, introdatetime, location, bookinout, retired, disposed) values ('" & project & "', 'B1', 'BLOOD', '', 10, 'ml', #2026/01/01#, 'Dalritro', '" & bookInOut & "', 0, 0);", True)
+        Dim id As Long = modADO.LastID
+        modADO.DoSql("update samples set samplenumber='S" & Format(id, "00000000") & "' where id=" & id & ";", True)
+        Return id
+    End Function
+End Class
+
+''' <summary>
+''' Sample jobs (J10-J18, J20) through frmSample, frmSplitSample, frmHistory and the main window's
+''' own routines.
+''' </summary>
+<Collection("VelvaTia module state")>
+Public Class SampleJobTests
+    Inherits JobTest
+
+    Private ReadOnly f As Form1
+    Private ReadOnly projectId As Integer
+
+    Public Sub New()
+        modADO.DoSql("insert into sampletypes (sampletype) values ('BLOOD');", True)
+        projectId = AddProject("P1")
+        f = New Form1()
+        f.tmrLocations.Enabled = False
+        f.tmrSamples.Enabled = False
+        Dim h As IntPtr = f.Handle
+        f.SettingUp = False
+        Run(f, "SetLocations")
+        f.treLocations.SelectedNode = f.treLocations.Nodes(0)
+        Run(f, "treLocations_AfterSelect", f.treLocations, New TreeViewEventArgs(f.treLocations.Nodes(0)))
+    End Sub
+
+    Public Overrides Sub Dispose()
+        Application.RemoveMessageFilter(f)
+        f.Dispose()
+        MyBase.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AddSampleNumbersItAndWritesHistory()
+        Answer = DialogResult.No ' no label
+        Dim s As New frmSample With {.CurrentLocation = "Dalritro", .ProjectID = projectId}
+        s.Show()
+        s.cboProjects.SelectedValue = projectId
+        s.cboSampleTypes.SelectedItem = "BLOOD"
+        s.txtBatch.Text = "B7"
+        Run(s, "cmdAdd_Click")
+        Dim id As String = Field("select id from samples where batchnumber='B7';", "id")
+        Assert.Equal("S" & Format(CLng(id), "00000000"), Field("select samplenumber from samples where id=" & id & ";", "samplenumber"))
+        Assert.Equal("IN", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+        Assert.Equal(1, Count("select id from history where actiontype='New sample';"))
+    End Sub
+
+    <Fact>
+    Public Sub EditSampleSavesTheChange()
+        Dim id As Long = NewSample("P1")
+        OnDialog(Of frmSample)(Sub(d)
+                                   d.txtNotes.Text = "thawed once"
+                                   d.cmdAdd.PerformClick()
+                               End Sub)
+        Run(f, "EditSample", New Long() {id})
+        Assert.Equal("thawed once", Field("select notes from samples where id=" & id & ";", "notes"))
+        Assert.Equal(0, Count("select id from locks;"))
+    End Sub
+
+    <Fact>
+    Public Sub SplitMakesChildrenAndRetiresTheOriginal()
+        Answer = DialogResult.No ' no labels
+        Dim id As Long = NewSample("P1")
+        Dim parent As String = "S" & Format(id, "00000000")
+        Dim s As New frmSplitSample With {.SampleID = id}
+        s.Show()
+        s.txtSplit.Text = "2"
+        s.optRetireSample.Checked = True
+        Run(s, "cmdSplit_Click")
+        Assert.Equal(2, Count("select id from samples where parent='" & parent & "';"))
+        Assert.True(Flag("select retired from samples where id=" & id & ";", "retired"))
+        ' frmHistory cuts the linked numbers at these positions
+        Dim child As String = Field("select sampleaction from history where actiontype='Split' and samplenumber<>'" & parent & "';", "sampleaction")
+        Assert.Equal(parent, Mid(child, 30, 9))
+        Dim used As String = Field("select sampleaction from history where actiontype='Split' and samplenumber='" & parent & "';", "sampleaction")
+        Assert.Equal(1, Count("select id from samples where samplenumber='" & Mid(used, 32, 9) & "' and parent='" & parent & "';"))
+    End Sub
+
+    <Fact>
+    Public Sub SplitWithoutAChoiceForTheOriginalAddsNothing()
+        Dim id As Long = NewSample("P1")
+        Dim s As New frmSplitSample With {.SampleID = id}
+        s.Show()
+        s.txtSplit.Text = "1"
+        Run(s, "cmdSplit_Click")
+        Assert.Equal(1, Count("select id from samples;"))
+        Assert.Contains("Cannot split sample!", Messages)
+    End Sub
+
+    <Fact>
+    Public Sub MoveBookOutAndBookIn()
+        modADO.DoSql("insert into locations (locationid, location, longlocation, base, parent, locationtype) values ('L00000003', 'FREEZER A', 'Dalritro / FREEZER A', 0, 1, 3);", True)
+        Dim id As Long = NewSample("P1", "IN")
+        Run(f, "BookOut", New Long() {id})
+        Assert.Equal("OUT", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+        Run(f, "BookIn", New Long() {id})
+        Assert.Equal("IN", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+        OnDialog(Of frmLocations)(Sub(d)
+                                      d.treLocations.SelectedNode = d.treLocations.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "FREEZER A")
+                                      d.cmdOK.PerformClick()
+                                  End Sub)
+        Run(f, "MoveSample", New Long() {id})
+        Assert.Equal("Dalritro / FREEZER A", Field("select location from samples where id=" & id & ";", "location"))
+        Assert.Equal(1, Count("select id from history where actiontype='Movement';"))
+    End Sub
+
+    <Fact>
+    Public Sub LockedSampleIsNotBookedOut()
+        Dim id As Long = NewSample("P1", "IN")
+        modLocks.LockRecord("S" & Format(id, "00000000"), "Sample")
+        Run(f, "BookOut", New Long() {id})
+        Assert.Equal("IN", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+    End Sub
+
+    <Fact>
+    Public Sub RetireAndDisposeWithAReason()
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        Run(f, "RetireSample", New Long() {a})
+        Assert.True(Flag("select retired from samples where id=" & a & ";", "retired"))
+        modADO.DoSql("insert into reasons (reason, [type]) values ('Expired', 'Disp');", True)
+        OnDialog(Of frmDispose)(Sub(d)
+                                    d.lstDispose.SelectedIndex = 0
+                                    d.cmdAdd.PerformClick()
+                                End Sub)
+        Run(f, "DisposeSamples", New Long() {b})
+        Assert.True(Flag("select disposed from samples where id=" & b & ";", "disposed"))
+        Assert.Equal("Dalritro / Disposed", Field("select location from samples where id=" & b & ";", "location"))
+        Assert.Contains("Reason: Expired", Field("select sampleaction from history where actiontype='Disposed';", "sampleaction"))
+    End Sub
+
+    <Fact>
+    Public Sub HistoryListsTheSampleActions()
+        Dim id As Long = NewSample("P1", "IN")
+        Run(f, "BookOut", New Long() {id})
+        Dim h As New frmHistory With {.SampleID = "S" & Format(id, "00000000")}
+        h.Show()
+        Application.DoEvents()
+        Assert.Equal(2, h.grdHistory.Rows.Count) ' header row and the book out
+    End Sub
+End Class
