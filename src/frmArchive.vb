@@ -97,7 +97,7 @@ Public Class frmArchive
                                   SqlTxt(CStr(drHis("ActionType"))) & "', '" & _
                                   SqlTxt(CStr(drHis("SampleAction"))) & "', '" & _
                                   SqlTxt(CStr(drHis("Technician"))) & "', #" & _
-                                  SqlDate(drHis("datetime")) & "#,'" & _
+                                  SqlDateTime(drHis("datetime")) & "#,'" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');"
             WriteHistory(str, aConn)
         Next
@@ -144,7 +144,7 @@ Public Class frmArchive
                                   SqlTxt(CStr(drHis("ActionType"))) & "', '" & _
                                   SqlTxt(CStr(drHis("SampleAction"))) & "', '" & _
                                   SqlTxt(CStr(drHis("Technician"))) & "', '" & _
-                                  SqlDate(drHis("Datetime")) & "', '" & _
+                                  SqlDateTime(drHis("Datetime")) & "', '" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');", False)
         Next
         drHis = Nothing
@@ -178,7 +178,7 @@ Public Class frmArchive
                                   SqlTxt(CStr(drHis("ActionType"))) & "', '" & _
                                   SqlTxt(CStr(drHis("SampleAction"))) & "', '" & _
                                   SqlTxt(CStr(drHis("Technician"))) & "', '" & _
-                                  SqlDate(drHis("Datetime")) & "', '" & _
+                                  SqlDateTime(drHis("Datetime")) & "', '" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');", False)
         Next
         drHis = Nothing

@@ -565,7 +565,10 @@ Namespace Global.C1.Win.C1Ribbon
 
         ''' <summary>Puts the visible tabs' pages on the tab control, keeping the current one.</summary>
         Friend Sub ShowTabs()
-            Dim current As TabPage = mTabControl.SelectedTab
+            ' Mono's SelectedTab throws while its index is stale after Clear, so read the index.
+            Dim current As TabPage = Nothing
+            Dim i As Integer = mTabControl.SelectedIndex
+            If i >= 0 AndAlso i < mTabControl.Controls.Count Then current = mTabControl.TabPages(i)
             mTabControl.SuspendLayout()
             mTabControl.TabPages.Clear()
             For Each t As RibbonTab In Tabs

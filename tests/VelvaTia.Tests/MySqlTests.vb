@@ -73,8 +73,6 @@ Public Class MsgAnswer
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Visible AndAlso f.Modal AndAlso f.GetType().Name.Contains("MessageBox") Then
                 captions.Add(f.Text)
-                Dim fld = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                If fld IsNot Nothing Then System.IO.File.AppendAllText("/tmp/mysql-msgs.txt", f.Text & ": " & CStr(fld.GetValue(f)) & vbLf & "----" & vbLf)
                 f.DialogResult = DialogResult.Yes
             End If
         Next
@@ -221,7 +219,8 @@ Public Class MySqlTests
             Application.DoEvents()
             Assert.Equal(2, v.grdArchive.Rows.Count)
             Assert.Equal("S00000042", v.grdArchive(1, "samplenumber").ToString())
-            Assert.Equal(old.Date, CDate(v.grdArchive(1, "datetime")).Date)
+            ' The archive keeps the time of day as well as the date.
+            Assert.Equal(old, CDate(v.grdArchive(1, "datetime")))
             ' The view puts the live database back.
             Assert.Equal(modADO.GetConnectionString(), modADO.MySqlConnString)
         Finally
