@@ -181,7 +181,7 @@ Public Class AdminJobTests
         Assert.Equal(2, c.grdInfo.Rows.Count) ' header row and the tampered row
     End Sub
 
-    <Fact(Skip:="frmArchive cannot open yet: its .resx lacks imgClock.ImageStream, which Mono cannot serialize")>
+    <Fact>
     Public Sub ArchiveMovesHistoryToTheArchiveDatabase()
         Dim archive As String = Path.ChangeExtension(db, ".archive.mdb")
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Archive.mdb"), archive)
@@ -194,6 +194,7 @@ Public Class AdminJobTests
         a.Show()
         Try
             Run(a, "cmdArchive_Click")
+            Assert.Equal({"Archive complete"}, Messages.ToArray()) ' no insert failed on the way
             Assert.Equal(0, Count("select id from history;"))
         Finally
             modReg.SaveRegValue("ArchiveDBPath", old)
