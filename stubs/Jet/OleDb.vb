@@ -232,7 +232,10 @@ Namespace Global.System.Data.OleDb
 
         Public Function ExecuteScalar() As Object
             Using cmd As SqliteCommand = ToSqlite()
-                Return cmd.ExecuteScalar()
+                Dim o As Object = cmd.ExecuteScalar()
+                ' As in Fill: count(*), @@IDENTITY and Long Integer values are Int32 in Jet.
+                If TypeOf o Is Long Then Return CInt(o)
+                Return o
             End Using
         End Function
 
@@ -268,11 +271,25 @@ Namespace Global.System.Data.OleDb
             SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
         End Sub
 
-        ''' <summary>Typed columns come from the declared column types (bit, datetime, int, varchar...).</summary>
+        ''' <summary>
+        ''' Typed columns come from the declared column types (bit, datetime, int, varchar...). SQLite
+        ''' gives INTEGER PRIMARY KEY and count(*) as Int64; Jet has no 64-bit integer and gives its
+        ''' Long Integer as Int32, so Int64 columns are handed out as Int32.
+        ''' </summary>
         Public Function Fill(dataSet As DataSet, srcTable As String) As Integer
             Using cmd As SqliteCommand = SelectCommand.ToSqlite()
                 Using da As New SqliteDataAdapter(cmd)
-                    Return da.Fill(dataSet, srcTable)
+                    Dim dtSqlite As New DataTable(srcTable)
+                    Dim iRows As Integer = da.Fill(dtSqlite)
+                    Dim dtJet As DataTable = dtSqlite.Clone()
+                    For Each col As DataColumn In dtJet.Columns
+                        If col.DataType Is GetType(Long) Then col.DataType = GetType(Integer)
+                    Next
+                    For Each dr As DataRow In dtSqlite.Rows
+                        dtJet.ImportRow(dr)
+                    Next
+                    dataSet.Tables.Add(dtJet)
+                    Return iRows
                 End Using
             End Using
         End Function
