@@ -112,9 +112,9 @@ Public Class frmCheckDateAlerts
                     If mYears <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and date_add(" & mField & ", interval " & mYears & " year) <='" & SqlDate(Now) & "';"
                 End If
                 If DbType = "ACCESS" Then
-                    If mDays <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and dateadd(" & mField & ", interval " & mDays & " day) <=#" & SqlDate(Now) & "#;"
-                    If mMonths <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and dateadd(" & mField & ", interval " & mMonths & "month) <=#" & SqlDate(Now) & "#;"
-                    If mYears <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and dateadd(" & mField & ", interval " & mYears & ", year) <=#" & SqlDate(Now) & "#;"
+                    If mDays <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and DateAdd('d', " & mDays & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mMonths <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and DateAdd('m', " & mMonths & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mYears <> 0 Then mSQL = "select id from samples where samplenumber='" & SqlTxt(grdAlerts(mRow, "samplenumber").ToString) & "' and DateAdd('yyyy', " & mYears & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
                 End If
                 If AreThereRecords(mSQL) <> 0 Then mFound = True
             End If
@@ -139,9 +139,9 @@ Public Class frmCheckDateAlerts
                     If mYears <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and date_add(" & mField & ", interval " & mYears & " year) <='" & SqlDate(Now) & "';"
                 End If
                 If DbType = "ACCESS" Then
-                    If mDays <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mDays & " day) <=#" & SqlDate(Now) & "#;"
-                    If mMonths <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mMonths & " month) <=#" & SqlDate(Now) & "#;"
-                    If mYears <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mYears & " year) <=#" & SqlDate(Now) & "#;"
+                    If mDays <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('d', " & mDays & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mMonths <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('m', " & mMonths & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mYears <> 0 Then mSQL = "select id from samples where batchnumber='" & SqlTxt(grdAlerts(mRow, "batchnumber").ToString) & "' and project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('yyyy', " & mYears & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
                 End If
                 If AreThereRecords(mSQL) <> 0 Then mFound = True
             End If
@@ -164,9 +164,9 @@ Public Class frmCheckDateAlerts
                     If mYears <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and date_add(" & mField & ", interval " & mYears & " year) <='" & SqlDate(Now) & "';"
                 End If
                 If DbType = "ACCESS" Then
-                    If mDays <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mDays & " day) <=#" & SqlDate(Now) & "#;"
-                    If mMonths <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mMonths & " month) <=#" & SqlDate(Now) & "#;"
-                    If mYears <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and dateadd(" & mField & ", interval " & mYears & " year) <=#" & SqlDate(Now) & "#;"
+                    If mDays <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('d', " & mDays & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mMonths <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('m', " & mMonths & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
+                    If mYears <> 0 Then mSQL = "select id from samples where project='" & SqlTxt(grdAlerts(mRow, "project").ToString) & "' and DateAdd('yyyy', " & mYears & ", " & mField & ") <=#" & SqlDate(Now) & "#;"
                 End If
                 If AreThereRecords(mSQL) <> 0 Then mFound = True
             End If

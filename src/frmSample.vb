@@ -152,7 +152,7 @@ Partial Public Class frmSample
 
             End If
             'visible based on user privileges
-            If Not GetField("select caneditsamples from users where username='" & SqlTxt(CurrentUser) & "';", "caneditsamples", "bln", False) Then
+            If Not CBool(GetField("select caneditsamples from users where username='" & SqlTxt(CurrentUser) & "';", "caneditsamples", "bln", False)) Then
                 ' This check is reached only when editing. Adding a new sample is not gated by
                 ' caneditsamples here.
                 DisableAllControls()

@@ -137,9 +137,9 @@ Module modFiles
 
     Function GetPath() As String
         Dim str As String = GetRegValue("AccessDBPath")
-        ' Drops the last 11 characters of the stored value. A value shorter than 11 characters
-        ' makes the length negative, and Left throws.
-        str = Left(str, Len(str) - 11)
+        ' Drops the last 12 characters of the stored value ("Dalritro.mdb"). A value shorter than
+        ' 12 characters makes the length negative, and Left throws.
+        str = Left(str, Len(str) - 12)
         Return str
     End Function
 

@@ -52,6 +52,8 @@ Namespace Global.System.Data.OleDb
         ''' </summary>
         Function Translate(strSql As String) As String
             If String.IsNullOrEmpty(strSql) Then Return strSql
+            ' Jet's DateAdd('d'|'m'|'yyyy', n, col) (R10) becomes SQLite's datetime(col, 'n days|months|years').
+            strSql = Regex.Replace(strSql, "\bdateadd\s*\(\s*'(d|m|yyyy)'\s*,\s*([-+]?\d+)\s*,\s*([\w\[\].]+)\s*\)", Function(m As Match) "datetime(" & m.Groups(3).Value & ", '" & m.Groups(2).Value & If(m.Groups(1).Value.ToLower() = "d", " days", If(m.Groups(1).Value.ToLower() = "m", " months", " years")) & "')", RegexOptions.IgnoreCase)
             Dim sb As New Text.StringBuilder
             Dim iPos As Integer = 0
             For Each q As Match In rxQuoted.Matches(strSql)

@@ -201,4 +201,72 @@ Public Class AdminJobTests
             File.Delete(archive)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub AlertCheckFiresADateAndAPeriodAlert()
+        AddProject("P1")
+        NewSample("P1") ' introduced 2026/01/01
+        modADO.DoSql("insert into alerts (alertname, alerttype, project, userfield, userfieldindex, alertdate) values ('A date', 'Project', 'P1', 'Intro date', '00', #2025/06/01#);", True)
+        modADO.DoSql("insert into alerts (alertname, alerttype, project, userfield, userfieldindex, days) values ('B period', 'Project', 'P1', 'Intro date', '00', '30');", True)
+        modADO.DoSql("insert into alerts (alertname, alerttype, project, userfield, userfieldindex, years) values ('C later', 'Project', 'P1', 'Intro date', '00', '5');", True)
+        Dim c As New frmCheckDateAlerts
+        c.Show()
+        c.grdAlerts.Row = 1
+        Run(c, "cmdCheck_Click")
+        Assert.NotEqual("", c.txtInfo.Text)
+        c.grdAlerts.Row = 3
+        Run(c, "cmdCheck_Click")
+        Assert.Equal("", c.txtInfo.Text) ' five years on is not yet reached
+        c.grdAlerts.Row = 2
+        Run(c, "cmdCheck_Click")
+        Assert.Equal(1, Messages.Where(Function(m) m = "Empty search").Count()) ' only the later alert found none
+        Run(c, "cmdCopy_Click")
+        Assert.Equal(1, Count("select id from samples where " & modMain.AlertSearch))
+    End Sub
+
+    <Fact>
+    Public Sub LogonRefusesAWrongPasswordAndForcesAChange()
+        modADO.DoSql("insert into users (username, userpassword, forcechange, deleted) values ('JSMITH', '" & modEncrypt.DownCode(modEncrypt.Encode("first1", 456, False)) & "', 1, 0);", True)
+        Dim l As New frmLogon
+        l.Show()
+        l.cboUsers.SelectedItem = "JSMITH"
+        l.txtPassword.Text = "wrong"
+        Run(l, "cmdOK_Click")
+        Assert.Contains("Cannot log on!", Messages)
+        OnDialog(Of frmChangePassword)(Sub(d)
+                                           d.txtOld.Text = "first1"
+                                           d.txtNew.Text = "second2"
+                                           d.txtCon.Text = "second2"
+                                           d.cmdChange.PerformClick()
+                                       End Sub)
+        l.txtPassword.Text = "first1"
+        Run(l, "cmdOK_Click")
+        Assert.False(Flag("select forcechange from users where username='JSMITH';", "forcechange"))
+        Assert.Equal("", modMain.CurrentUser)
+        l.txtPassword.Text = "second2"
+        Run(l, "cmdOK_Click")
+        Assert.Equal("JSMITH", modMain.CurrentUser)
+    End Sub
+
+    <Fact>
+    Public Sub CompressLeavesWorkingCompactedDatabases()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "vt-compact-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        AddProject("P1")
+        NewSample("P1")
+        File.Copy(db, Path.Combine(dir, "Dalritro.mdb"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Archive.mdb"), Path.Combine(dir, "Archive.mdb"))
+        Dim old As String = modReg.GetRegValue("AccessDBPath")
+        modReg.SaveRegValue("AccessDBPath", Path.Combine(dir, "Dalritro.mdb"))
+        Try
+            modCompactDatabase.CompactDatabase()
+            Assert.Contains("Compact successfull", Messages)
+            Assert.Equal({"Archive.mdb", "Dalritro.mdb"}, Directory.GetFiles(dir).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
+            modADO.AccessConnString = modADO.AccessConnection & Path.Combine(dir, "Dalritro.mdb") & modADO.AccessPassword
+            Assert.Equal(1, Count("select id from samples where project='P1';"))
+        Finally
+            modReg.SaveRegValue("AccessDBPath", old)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

@@ -35,8 +35,10 @@ Public MustInherit Class JobTest
     End Sub
 
     Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible Then Continue For
+        Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
+        ' while a message box is up (one a dialog's Load raised, say) only it is answered
+        If forms.Any(Function(x) x.GetType().Name.Contains("MessageBox")) Then forms = forms.Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+        For Each f As Form In forms
             ' a dialog is answered once it is shown (its Load done and its loop running)
             If Not seen.ContainsKey(f) Then
                 seen(f) = 0
@@ -191,7 +193,7 @@ Public Class SampleJobTests
         Assert.Equal(1, Count("select id from history where actiontype='New sample';"))
     End Sub
 
-    <Fact(Skip:="under examination: the edit is not saved when driven from the test")>
+    <Fact>
     Public Sub EditSampleSavesTheChange()
         Dim id As Long = NewSample("P1")
         Dim s As New frmSample With {.SampleID = New Long() {id}}
@@ -232,7 +234,7 @@ Public Class SampleJobTests
         Assert.Contains("Cannot split sample!", Messages)
     End Sub
 
-    <Fact(Skip:="under examination: the frmLocations answer does not reach its node")>
+    <Fact>
     Public Sub MoveBookOutAndBookIn()
         modADO.DoSql("insert into locations (locationid, location, longlocation, base, parent, locationtype) values ('L00000003', 'FREEZER A', 'Dalritro / FREEZER A', 0, 1, 3);", True)
         Dim id As Long = NewSample("P1", "IN")
