@@ -331,17 +331,4 @@ Module modPrinting
         End Using
     End Function
 
-    ''' <summary>
-    ''' Draws page 1 of a label job on g as PrintSampleElements draws it for the printer, for
-    ''' checking label output where no printer is installed (Mono's PrintDocument needs one).
-    ''' </summary>
-    Friend Sub DrawLabelPage(LabelName As String, SampleNumbers As String, bTestPrint As Boolean, g As Graphics)
-        PrintLabelName = LabelName
-        SampleList = Split(SampleNumbers, ",")
-        If bTestPrint Then NumSamples = 1 Else NumSamples = UBound(SampleList)
-        Counter = 0
-        TestPrint = bTestPrint
-        PrintSampleElements(Nothing, New PrintPageEventArgs(g, Rectangle.Empty, Rectangle.Empty, Nothing))
-    End Sub
-
 End Module

@@ -47,6 +47,20 @@ Public Class LabelTests
         Return sn
     End Function
 
+    ' Runs modPrinting's own page handler on g with the state PrintLabel sets, because Mono's
+    ' PrintDocument needs an installed printer.
+    Private Shared Sub DrawLabelPage(label As String, numbers As String, testPrint As Boolean, g As Graphics)
+        Dim m As Type = GetType(VelvaTia.frmLabelDesigner).Assembly.GetType("VelvaTia.modPrinting")
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim list As String() = Split(numbers, ",")
+        modMain.PrintLabelName = label
+        m.GetField("SampleList", flags).SetValue(Nothing, list)
+        m.GetField("NumSamples", flags).SetValue(Nothing, If(testPrint, 1, UBound(list)))
+        m.GetField("Counter", flags).SetValue(Nothing, 0)
+        modMain.TestPrint = testPrint
+        m.GetMethod("PrintSampleElements", flags).Invoke(Nothing, {Nothing, New Printing.PrintPageEventArgs(g, Rectangle.Empty, Rectangle.Empty, Nothing)})
+    End Sub
+
     ' Page 1 of a label job as the printer would get it, at 300 dpi, and what ZXing reads from its
     ' Code128 and (from the part of the page around that element) its Data Matrix.
     Private Function PrintedCodes(label As String, numbers As String, testPrint As Boolean) As String()
@@ -54,7 +68,7 @@ Public Class LabelTests
             page.SetResolution(300, 300)
             Using g As Graphics = Graphics.FromImage(page)
                 g.Clear(Color.White)
-                modPrinting.DrawLabelPage(label, numbers, testPrint, g)
+                DrawLabelPage(label, numbers, testPrint, g)
             End Using
             Dim reader As New ZXing.BarcodeReader()
             reader.Options.TryHarder = True
