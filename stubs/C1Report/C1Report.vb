@@ -7,15 +7,10 @@
 '   </Report></Reports>
 ' Fields(name).Text set by the code is drawn (Header fields on the first page, PageHeader fields on
 ' the following pages); the rows of DataSource.Recordset (a DataTable) are drawn as table rows,
-' page after page, into Document (a PrintDocument). RenderToFile(file, FileFormatEnum.Text) writes
-' the same pages as text.
+' page after page, into Document (a PrintDocument).
 Imports System.Drawing.Printing
 
 Namespace Global.C1.C1Report
-
-    Public Enum FileFormatEnum
-        Text = 0
-    End Enum
 
     Public Class Field
         Public Name As String = ""
@@ -254,31 +249,6 @@ Namespace Global.C1.C1Report
                 Next
             End Using
             e.HasMorePages = _nextRow < rowsData.Length
-        End Sub
-
-        ''' <summary>Renders the report to a file; FileFormatEnum.Text writes each page's text, one item a line.</summary>
-        Public Sub RenderToFile(ByVal fileName As String, ByVal format As FileFormatEnum)
-            Dim sb As New System.Text.StringBuilder
-            Dim rowsData As DataRow() = Rows()
-            ' a Letter page (1/100 inch) with one-inch margins, as the PrintDocument's default page
-            Dim bounds As New RectangleF(100, 100, 650, 900)
-            Dim nextRow As Integer = 0
-            Dim page As Integer = 0
-            Using bmp As New Bitmap(10, 10), g As Graphics = Graphics.FromImage(bmp)
-                g.PageUnit = GraphicsUnit.Display
-                Do
-                    page += 1
-                    Dim lastTop As Single = -1
-                    For Each it As Item In LayoutPage(g, bounds, page, rowsData, nextRow)
-                        If it.Rect.Top = lastTop Then sb.Append(vbTab) Else If lastTop >= 0 Then sb.AppendLine()
-                        sb.Append(it.Text.Replace(vbCr, "").Replace(vbLf, " / "))
-                        lastTop = it.Rect.Top
-                    Next
-                    sb.AppendLine()
-                    sb.AppendLine(ChrW(12))
-                Loop While nextRow < rowsData.Length
-            End Using
-            IO.File.WriteAllText(fileName, sb.ToString)
         End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
