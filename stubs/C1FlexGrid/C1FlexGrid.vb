@@ -876,6 +876,8 @@ Namespace Global.C1.Win.C1FlexGrid
                     mList.Add(New Row(mGrid, mList.Count))
                 Loop
                 If mGrid.Row >= value Then mGrid.Row = value - 1
+                ' Once there are scrollable rows the cursor stands on one, the first at the start.
+                If mGrid.Row < mFixed AndAlso value > mFixed Then mGrid.Row = mFixed
                 mGrid.UpdateView()
             End Set
         End Property
@@ -916,6 +918,7 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Function Add() As Row
             Dim r As New Row(mGrid, mList.Count)
             mList.Add(r)
+            If mGrid.Row < mFixed AndAlso r.Index >= mFixed Then mGrid.Row = r.Index
             mGrid.UpdateView()
             Return r
         End Function

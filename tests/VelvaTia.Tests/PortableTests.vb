@@ -154,7 +154,6 @@ Public Class PortableTests
             Run(w, "txtScan_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Next
         Assert.Equal(2, modADO.AreThereRecords("select id from locks where lockinfo in ('" & s1 & "', '" & s2 & "');"))
-        w.grdSamples.Row = 1
         Run(w, "cmdAction_Click")
         w.Close()
 

@@ -167,6 +167,8 @@ Public Class SampleJobTests
         Dim h As IntPtr = f.Handle
         f.SettingUp = False
         Run(f, "SetLocations")
+        Run(f, "FillProjectCombo")
+        f.radList.Checked = True ' as Form1_Load
         f.treLocations.SelectedNode = f.treLocations.Nodes(0)
         Run(f, "treLocations_AfterSelect", f.treLocations, New TreeViewEventArgs(f.treLocations.Nodes(0)))
     End Sub
@@ -274,6 +276,91 @@ Public Class SampleJobTests
         Assert.Equal("Dalritro / Disposed", Field("select location from samples where id=" & b & ";", "location"))
         Assert.Contains("Reason: Expired", Field("select sampleaction from history where actiontype='Disposed';", "sampleaction"))
     End Sub
+
+    <Fact>
+    Public Sub AddToAndRemoveFromMySamples()
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        ShowLocation("Dalritro")
+        SelectRows(a)
+        Run(f, "cmsSamplesAddMy_Click")
+        Assert.Equal("ADMIN", Field("select mysamples from samples where id=" & a & ";", "mysamples"))
+        Assert.Equal("", Field("select mysamples from samples where id=" & b & ";", "mysamples"))
+        ShowLocation("My Samples")
+        Assert.Equal("Remove from My Samples", f.rbcmdSamplesAddMy.Text)
+        Assert.Equal(New Long() {a}, GridIDs())
+        SelectRows(a)
+        Run(f, "cmsSamplesAddMy_Click")
+        Assert.Equal("", Field("select mysamples from samples where id=" & a & ";", "mysamples"))
+    End Sub
+
+    <Fact>
+    Public Sub SearchByFieldsBySqlAndBySavedSearch()
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        modADO.DoSql("update samples set batchnumber='B9', notes='frozen' where id=" & b & ";", True)
+        Run(f, "rbcmdSearch_Click")
+        f.txtBatch.Text = "B9"
+        Run(f, "cmdFilter_Click")
+        Assert.Equal(New Long() {b}, GridIDs())
+        f.txtSql.Text = "notes='frozen'"
+        Run(f, "cmdFilter_Click")
+        Assert.Equal(New Long() {b}, GridIDs())
+        ' the free condition is kept as a saved search and can be run again from frmSearches
+        f.txtSql.Text = "batchnumber='B1'"
+        Run(f, "cmdFilter_Click")
+        Assert.Equal(New Long() {a}, GridIDs())
+        OnDialog(Of frmSearches)(Sub(d)
+                                     d.lstSearches.SelectedItem = "select * from samples where notes='frozen'"
+                                     d.cmdOK.PerformClick()
+                                 End Sub)
+        Run(f, "cmdSearches_Click")
+        Assert.Equal("notes='frozen'", f.txtSql.Text)
+        Assert.Equal(New Long() {b}, GridIDs())
+    End Sub
+
+    <Fact>
+    Public Sub UnretireClearsTheRetiredFlag()
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        modADO.DoSql("update samples set retired=1;", True)
+        f.chkRetired.Checked = True
+        ShowLocation("Dalritro")
+        SelectRows(a)
+        Run(f, "UnRetireSamples")
+        Assert.False(Flag("select retired from samples where id=" & a & ";", "retired"))
+        Assert.True(Flag("select retired from samples where id=" & b & ";", "retired"))
+        Assert.Equal("Unretired Sample", Field("select sampleaction from history where samplenumber='S" & Format(a, "00000000") & "';", "sampleaction"))
+    End Sub
+
+    <Fact>
+    Public Sub BatchRetireRetiresTheWholeBatch()
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1"), c As Long = NewSample("P1")
+        modADO.DoSql("update samples set batchnumber='B2' where id=" & c & ";", True)
+        ShowLocation("Dalritro")
+        SelectRows(b)
+        Run(f, "RetireBatch")
+        Assert.True(Flag("select retired from samples where id=" & a & ";", "retired"))
+        Assert.True(Flag("select retired from samples where id=" & b & ";", "retired"))
+        Assert.False(Flag("select retired from samples where id=" & c & ";", "retired"))
+        Assert.Equal(2, Count("select id from history where actiontype='Retired';"))
+    End Sub
+
+    ''' <summary>Shows the samples of a top-level location as a click in the tree does.</summary>
+    Private Sub ShowLocation(ByVal name As String)
+        Dim n As TreeNode = f.treLocations.Nodes.Cast(Of TreeNode)().First(Function(x) x.Text = name)
+        f.treLocations.SelectedNode = n
+        Run(f, "treLocations_AfterSelect", f.treLocations, New TreeViewEventArgs(n))
+    End Sub
+
+    ''' <summary>Selects the grid rows of these samples; the first becomes the current row.</summary>
+    Private Sub SelectRows(ParamArray ids() As Long)
+        For r As Integer = f.grdSamples.Rows.Fixed To f.grdSamples.Rows.Count - 1
+            f.grdSamples.Rows(r).Selected = ids.Contains(CLng(f.grdSamples(r, "ID")))
+            If CLng(f.grdSamples(r, "ID")) = ids(0) Then f.grdSamples.Row = r
+        Next
+    End Sub
+
+    Private Function GridIDs() As Long()
+        Return Enumerable.Range(f.grdSamples.Rows.Fixed, f.grdSamples.Rows.Count - f.grdSamples.Rows.Fixed).Select(Function(r) CLng(f.grdSamples(r, "ID"))).ToArray()
+    End Function
 
     <Fact>
     Public Sub HistoryListsTheSampleActions()
