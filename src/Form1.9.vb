@@ -261,7 +261,7 @@ Partial Public Class Form1
             If Not Convert.ToBoolean(objRecord("Disposed")) Then
                 If Not Convert.ToBoolean(objRecord("Retired")) Then
                     If retirein Or objRecord("BookInOut") = "OUT" Then
-                        If AreThereRecords("select id from locks where lockinfo='" & Format(lngSampleID, "00000000") & "' and locktype='Sample';") = 0 Then
+                        If AreThereRecords("select id from locks where lockinfo='S" & Format(objRecord("ID"), "00000000") & "' and locktype='Sample';") = 0 Then
                             DoSql("update samples set retired=1 where id=" & objRecord("ID") & ";", False)
                             AddHistory(objRecord("samplenumber"), "Retired", "Sample Retired", "", "")
                         Else

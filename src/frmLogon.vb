@@ -57,6 +57,9 @@ Public Class frmLogon
             Dim changepw As New frmChangePassword
             changepw.UserName = cboUsers.SelectedItem
             changepw.ShowDialog()
+            ' Disposed at once: under Mono the finalizer of a dropped dialog and of its message
+            ' boxes lays out its controls after their fonts are freed, and the program ends.
+            changepw.Dispose()
             Exit Sub
         End If
 
@@ -69,6 +72,7 @@ Public Class frmLogon
                     Dim changepw As New frmChangePassword
                     changepw.UserName = cboUsers.SelectedItem
                     changepw.ShowDialog()
+            changepw.Dispose()
                     Exit Sub
                 End If
             End If
@@ -93,6 +97,7 @@ Public Class frmLogon
         Dim changepw As New frmChangePassword
         changepw.UserName = cboUsers.SelectedItem
         changepw.ShowDialog()
+        changepw.Dispose()
     End Sub
 
 End Class

@@ -334,12 +334,16 @@ Public Class SampleJobTests
     Public Sub BatchRetireRetiresTheWholeBatch()
         Dim a As Long = NewSample("P1"), b As Long = NewSample("P1"), c As Long = NewSample("P1")
         modADO.DoSql("update samples set batchnumber='B2' where id=" & c & ";", True)
+        Dim d As Long = NewSample("P1")
+        modLocks.LockRecord("S" & Format(d, "00000000"), "Sample") ' being edited elsewhere
         ShowLocation("Dalritro")
         SelectRows(b)
         Run(f, "RetireBatch")
         Assert.True(Flag("select retired from samples where id=" & a & ";", "retired"))
         Assert.True(Flag("select retired from samples where id=" & b & ";", "retired"))
         Assert.False(Flag("select retired from samples where id=" & c & ";", "retired"))
+        Assert.False(Flag("select retired from samples where id=" & d & ";", "retired"))
+        Assert.Contains("Could not retire all samples!", Messages)
         Assert.Equal(2, Count("select id from history where actiontype='Retired';"))
     End Sub
 
