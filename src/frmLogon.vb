@@ -72,7 +72,7 @@ Public Class frmLogon
                     Dim changepw As New frmChangePassword
                     changepw.UserName = cboUsers.SelectedItem
                     changepw.ShowDialog()
-            changepw.Dispose()
+                    changepw.Dispose()
                     Exit Sub
                 End If
             End If
