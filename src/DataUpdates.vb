@@ -136,9 +136,9 @@ Public Class DataUpdates
 
             UpdateProgress("Deleting old User Field data...", 500)
 
-            DoSql("DELETE FROM userfields WHERE ProjectID IS NULL", False)
-            DoSql("DELETE FROM dropdown WHERE ProjectID IS NULL", False)
-            DoSql("DELETE FROM columns WHERE ProjectID IS NULL", False)
+            DoSql("DELETE FROM UserFields WHERE ProjectID IS NULL", False)
+            DoSql("DELETE FROM DropDown WHERE ProjectID IS NULL", False)
+            DoSql("DELETE FROM Columns WHERE ProjectID IS NULL", False)
 
             ' Update MassUnits table
             If AreThereRecords("SELECT * FROM MassUnits") = 0 Then

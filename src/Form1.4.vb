@@ -21,20 +21,11 @@ Partial Public Class Form1
     Private Delegate Sub LocationDelegate()
 
     ''' <summary>
-    ''' Location types in the order of the tree's image list (modLocations.GetImageList). A box
+    ''' Location types by their index in the tree's image list (modLocations.GetImageList). A box
     ''' (SubLocation) is the only type that holds sublocations.
     ''' </summary>
     Public Enum lngLocationTypeEnum As Long
-        Root = 0
-        Building = 1
-        Room = 2
-        Freezer = 3
-        Shelf = 4
-        Rack = 5
-        Drawer = 6
         SubLocation = 7
-        Disposed = 8
-        My = 9
     End Enum
 
     ''' <summary>

@@ -4,13 +4,10 @@ Public Class frmInput
     Public Enum eInputType
         AlphaNumeric
         AlphaNumericNoSpace
-        AlphaOnly
-        AlphaOnlyNoSpace
     End Enum
 
     Public Enum eInputCase
         Upper
-        Lower
         Mixed
     End Enum
 
@@ -61,7 +58,6 @@ Public Class frmInput
         Set(ByVal value As eInputCase)
             mInputCase = value
             If value = eInputCase.Upper Then txtInput.CharacterCasing = CharacterCasing.Upper
-            If value = eInputCase.Lower Then txtInput.CharacterCasing = CharacterCasing.Lower
             If value = eInputCase.Mixed Then txtInput.CharacterCasing = CharacterCasing.Normal
         End Set
     End Property
@@ -78,10 +74,6 @@ Public Class frmInput
                 e.Handled = KeysAlphaNumeric(e.KeyChar)
             Case eInputType.AlphaNumericNoSpace
                 e.Handled = KeysAlphaNumericNoSpace(e.KeyChar)
-            Case eInputType.AlphaOnly
-                e.Handled = KeysAlphaOnly(e.KeyChar)
-            Case eInputType.AlphaOnlyNoSpace
-                e.Handled = KeysAlphaOnlyNoSpace(e.KeyChar)
         End Select
     End Sub
 
@@ -89,7 +81,6 @@ Public Class frmInput
         ' Callers read the answer from FormInput.
         FormInput = txtInput.Text
         If InputCase = eInputCase.Upper Then FormInput = UCase(FormInput)
-        If InputCase = eInputCase.Lower Then FormInput = LCase(FormInput)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

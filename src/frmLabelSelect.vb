@@ -18,9 +18,6 @@ Public Class frmLabelSelect
         Next
         Try
             cboPrinters.SelectedItem = modReg.GetReg("Settings", "LabelPrinter", "x")
-            ' SelectedItem ignores a name that is not in the list instead of throwing, so that
-            ' case also falls back to the first printer.
-            If cboPrinters.SelectedIndex = -1 And cboPrinters.Items.Count > 0 Then cboPrinters.SelectedIndex = 0
         Catch ex As Exception
             cboPrinters.SelectedIndex = 0
         End Try
@@ -39,7 +36,6 @@ Public Class frmLabelSelect
         Else
             Try
                 lstLabels.SelectedItem = modReg.GetReg("Settings", "LastLabel", "x")
-                If lstLabels.SelectedIndex = -1 And lstLabels.Items.Count > 0 Then lstLabels.SelectedIndex = 0
             Catch ex As Exception
                 lstLabels.SelectedIndex = 0
             End Try

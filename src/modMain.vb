@@ -40,10 +40,6 @@ Module modMain
     Public PaperSize As Integer
 
     ''' <summary>
-    ''' Builds the main window, hides the config and admin ribbon groups, then blocks in
-    ''' Application.Run until that window closes.
-    ''' </summary>
-    ''' <summary>
     ''' The program's start (StartupObject VelvaTia.modMain): runs StartApp.
     ''' </summary>
     <STAThread()>
@@ -51,6 +47,10 @@ Module modMain
         StartApp()
     End Sub
 
+    ''' <summary>
+    ''' Builds the main window, hides the config and admin ribbon groups, then blocks in
+    ''' Application.Run until that window closes.
+    ''' </summary>
     Public Sub StartApp()
         Dim frm As New Form1
 

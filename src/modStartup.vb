@@ -226,7 +226,7 @@ Module modStartup
                                 ' Both versions are stored only after the updates succeed, so a
                                 ' failed update is tried again at the next start.
                                 SaveRegValue(CURRENT_VERSION, Application.ProductVersion)
-                                DoSql("UPDATE settings SET Version='" & Application.ProductVersion & "'", False)
+                                DoSql("UPDATE Settings SET Version='" & Application.ProductVersion & "'", False)
                             Else
                                 MsgBox("Database updates failed. Dalritro cannot continue.", MsgBoxStyle.Critical, "System Error - Startup()")
                                 End

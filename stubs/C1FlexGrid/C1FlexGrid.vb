@@ -37,14 +37,11 @@ Namespace Global.C1.Win.C1FlexGrid
     End Enum
 
     Public Enum PrintGridFlags
-        None = 0
         FitToPage = 1
         FitToPageWidth = 2
     End Enum
 
     Public Enum ClearFlags
-        Content = 1
-        Style = 2
         UserData = 4
     End Enum
 
@@ -165,8 +162,8 @@ Namespace Global.C1.Win.C1FlexGrid
                 End If
                 Dim wasInit As Boolean = mInit
                 mInit = True
-                mRows.SetRows(New List(Of Row))
-                mCols.SetColumns(New List(Of Column))
+                mRows.SetItems(New List(Of Row))
+                mCols.SetItems(New List(Of Column))
                 mCols.Count = mCols.Fixed + dt.Columns.Count
                 mRows.Count = mRows.Fixed + dt.Rows.Count
                 For i As Integer = 0 To dt.Columns.Count - 1
@@ -204,7 +201,7 @@ Namespace Global.C1.Win.C1FlexGrid
                     Next
                 End If
                 PushSelection()
-                RaiseEvent AfterSelChange(Me, New RangeEventArgs(GetCellRange(Math.Max(value, 0), 0)))
+                RaiseEvent AfterSelChange(Me, New RangeEventArgs)
             End Set
         End Property
 
@@ -712,7 +709,7 @@ Namespace Global.C1.Win.C1FlexGrid
             mRows.SortData(col, mSortAscending)
             If cursor IsNot Nothing Then mRow = cursor.Index
             UpdateView()
-            RaiseEvent AfterSort(Me, New SortColEventArgs(col))
+            RaiseEvent AfterSort(Me, New SortColEventArgs)
         End Sub
 
         ''' <summary>The DataGridView that shows the cells and passes the user's actions back.</summary>
@@ -837,7 +834,7 @@ Namespace Global.C1.Win.C1FlexGrid
                         mGrid.Rows(vr.Index + fixedRows).SetSelected(True)
                     Next
                 End If
-                mGrid.OnAfterSelChange(New RangeEventArgs(mGrid.Selection))
+                mGrid.OnAfterSelChange(New RangeEventArgs)
             End Sub
         End Class
 
@@ -853,16 +850,23 @@ Namespace Global.C1.Win.C1FlexGrid
 
     End Class
 
-    Public Class RowCollection
+    ''' <summary>What the row and column collections share: a list whose first Fixed items are fixed.</summary>
+    Public MustInherit Class GridItemCollection(Of T)
         Implements IEnumerable
 
-        Private ReadOnly mGrid As C1FlexGrid
-        Private mList As New List(Of Row)
-        Private mFixed As Integer = 1
-        Private mDefaultSize As Integer = 20
+        Protected ReadOnly mGrid As C1FlexGrid
+        Protected mList As New List(Of T)
+        Protected mFixed As Integer
 
-        Friend Sub New(ByVal grid As C1FlexGrid)
+        Friend Sub New(ByVal grid As C1FlexGrid, ByVal fixedCount As Integer)
             mGrid = grid
+            mFixed = fixedCount
+        End Sub
+
+        Protected MustOverride Function NewItem(ByVal index As Integer) As T
+
+        ''' <summary>Called after the list has taken a new count, before the view is rebuilt.</summary>
+        Protected Overridable Sub CountChanged(ByVal value As Integer)
         End Sub
 
         Public Property Count() As Integer
@@ -873,11 +877,9 @@ Namespace Global.C1.Win.C1FlexGrid
                 If value < 0 Then value = 0
                 If mList.Count > value Then mList.RemoveRange(value, mList.Count - value)
                 Do While mList.Count < value
-                    mList.Add(New Row(mGrid, mList.Count))
+                    mList.Add(NewItem(mList.Count))
                 Loop
-                If mGrid.Row >= value Then mGrid.Row = value - 1
-                ' Once there are scrollable rows the cursor stands on one, the first at the start.
-                If mGrid.Row < mFixed AndAlso value > mFixed Then mGrid.Row = mFixed
+                CountChanged(value)
                 mGrid.UpdateView()
             End Set
         End Property
@@ -892,6 +894,40 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
 
+        Default Public ReadOnly Property Item(ByVal index As Integer) As T
+            Get
+                Return mList(index)
+            End Get
+        End Property
+
+        Friend Sub SetItems(ByVal items As List(Of T))
+            mList = items
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return mList.GetEnumerator
+        End Function
+    End Class
+
+    Public Class RowCollection
+        Inherits GridItemCollection(Of Row)
+
+        Private mDefaultSize As Integer = 20
+
+        Friend Sub New(ByVal grid As C1FlexGrid)
+            MyBase.New(grid, 1)
+        End Sub
+
+        Protected Overrides Function NewItem(ByVal index As Integer) As Row
+            Return New Row(mGrid, index)
+        End Function
+
+        Protected Overrides Sub CountChanged(ByVal value As Integer)
+            If mGrid.Row >= value Then mGrid.Row = value - 1
+            ' Once there are scrollable rows the cursor stands on one, the first at the start.
+            If mGrid.Row < mFixed AndAlso value > mFixed Then mGrid.Row = mFixed
+        End Sub
+
         Public Property DefaultSize() As Integer
             Get
                 Return mDefaultSize
@@ -900,12 +936,6 @@ Namespace Global.C1.Win.C1FlexGrid
                 mDefaultSize = value
                 mGrid.UpdateView()
             End Set
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Row
-            Get
-                Return mList(index)
-            End Get
         End Property
 
         ''' <summary>The selected rows, top to bottom.</summary>
@@ -930,10 +960,6 @@ Namespace Global.C1.Win.C1FlexGrid
             mGrid.UpdateView()
         End Sub
 
-        Friend Sub SetRows(ByVal rows As List(Of Row))
-            mList = rows
-        End Sub
-
         ''' <summary>Orders the data rows (the fixed rows stay on top) by one column.</summary>
         Friend Sub SortData(ByVal col As Integer, ByVal ascending As Boolean)
             Dim data As List(Of Row) = mList.Skip(mFixed).ToList
@@ -953,10 +979,6 @@ Namespace Global.C1.Win.C1FlexGrid
             Next
         End Sub
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator
-        End Function
-
         Private Class ValueComparer
             Implements IComparer(Of Object)
 
@@ -971,7 +993,6 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class SelectedRowCollection
-        Implements IEnumerable
 
         Private ReadOnly mList As List(Of Row)
 
@@ -990,10 +1011,6 @@ Namespace Global.C1.Win.C1FlexGrid
                 Return mList(index)
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator
-        End Function
     End Class
 
     Public Class Row
@@ -1054,15 +1071,6 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
 
-        Default Public Property Item(ByVal col As Integer) As Object
-            Get
-                Return mGrid(mIndex, col)
-            End Get
-            Set(ByVal value As Object)
-                mGrid(mIndex, col) = value
-            End Set
-        End Property
-
         Default Public Property Item(ByVal colName As String) As Object
             Get
                 Return mGrid(mIndex, colName)
@@ -1108,48 +1116,18 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class ColumnCollection
-        Implements IEnumerable
-
-        Private ReadOnly mGrid As C1FlexGrid
-        Private mList As New List(Of Column)
-        Private mFixed As Integer = 0
+        Inherits GridItemCollection(Of Column)
 
         Friend Sub New(ByVal grid As C1FlexGrid)
-            mGrid = grid
+            MyBase.New(grid, 0)
         End Sub
 
-        Public Property Count() As Integer
-            Get
-                Return mList.Count
-            End Get
-            Set(ByVal value As Integer)
-                If value < 0 Then value = 0
-                If mList.Count > value Then mList.RemoveRange(value, mList.Count - value)
-                Do While mList.Count < value
-                    mList.Add(New Column(mGrid, mList.Count))
-                Loop
-                mGrid.UpdateView()
-            End Set
-        End Property
-
-        Public Property Fixed() As Integer
-            Get
-                Return mFixed
-            End Get
-            Set(ByVal value As Integer)
-                mFixed = value
-                If mList.Count < value Then Count = value Else mGrid.UpdateView()
-            End Set
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Column
-            Get
-                Return mList(index)
-            End Get
-        End Property
+        Protected Overrides Function NewItem(ByVal index As Integer) As Column
+            Return New Column(mGrid, index)
+        End Function
 
         ''' <summary>The column of that name; the name is matched without regard to case.</summary>
-        Default Public ReadOnly Property Item(ByVal name As String) As Column
+        Default Public Overloads ReadOnly Property Item(ByVal name As String) As Column
             Get
                 For Each c As Column In mList
                     If String.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase) Then Return c
@@ -1165,13 +1143,6 @@ Namespace Global.C1.Win.C1FlexGrid
             Return c
         End Function
 
-        Friend Sub SetColumns(ByVal cols As List(Of Column))
-            mList = cols
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return mList.GetEnumerator
-        End Function
     End Class
 
     Public Class Column
@@ -1294,14 +1265,8 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
 
-        ''' <summary>Clears the range's content and/or styles; the grid keeps no user data, so UserData clears nothing.</summary>
+        ''' <summary>Clears the range's user data; the grid keeps none, so there is nothing to clear.</summary>
         Public Sub Clear(ByVal flags As ClearFlags)
-            For r As Integer = Math.Max(mR1, 0) To Math.Min(mR2, mGrid.Rows.Count - 1)
-                For c As Integer = Math.Max(mC1, 0) To Math.Min(mC2, mGrid.Cols.Count - 1)
-                    If (flags And ClearFlags.Content) <> 0 Then mGrid(r, c) = Nothing
-                    If (flags And ClearFlags.Style) <> 0 Then mGrid.Rows(r).SetCellStyle(c, Nothing)
-                Next
-            Next
         End Sub
     End Class
 
@@ -1316,22 +1281,10 @@ Namespace Global.C1.Win.C1FlexGrid
 
     Public Class SortColEventArgs
         Inherits EventArgs
-
-        Public Sub New(ByVal col As Integer)
-            Me.Col = col
-        End Sub
-
-        Public ReadOnly Property Col As Integer
     End Class
 
     Public Class RangeEventArgs
         Inherits EventArgs
-
-        Public Sub New(ByVal newRange As CellRange)
-            Me.NewRange = newRange
-        End Sub
-
-        Public ReadOnly Property NewRange As CellRange
     End Class
 
     Public Class BeforeMouseDownEventArgs
@@ -1349,7 +1302,6 @@ End Namespace
 
 Namespace Global.C1.Win.C1FlexGrid.Util.BaseControls
     Public Enum BorderStyleEnum
-        None
         FixedSingle
     End Enum
 End Namespace

@@ -13,9 +13,9 @@ Imports System.Drawing.Printing
 Namespace Global.C1.C1Report
 
     Public Class Field
-        Public Name As String = ""
-        Public Section As String = "Header"
-        Public Caption As String = ""
+        Friend Name As String = ""
+        Friend Section As String = "Header"
+        Friend Caption As String = ""
         Public Property Text As String = ""
     End Class
 
@@ -31,12 +31,6 @@ Namespace Global.C1.C1Report
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return list.Count
-            End Get
-        End Property
-
         Friend ReadOnly Property All As List(Of Field)
             Get
                 Return list
@@ -46,12 +40,11 @@ Namespace Global.C1.C1Report
 
     Public Class DataSourceInfo
         Public Property ConnectionString As String = ""
-        Public Property RecordSource As String = ""
         ''' <summary>The records drawn as rows: a DataTable (or a DataView).</summary>
         Public Property Recordset As Object
     End Class
 
-    Public Class ReportColumn
+    Friend Class ReportColumn
         Public Field As String = ""
         Public Caption As String = ""
         Public Width As Single = 1
@@ -161,7 +154,7 @@ Namespace Global.C1.C1Report
             Return v.ToString
         End Function
 
-        ' One page of layout: (text, rectangle, bold) items, used for drawing and for text output.
+        ' One page of layout: (text, rectangle, bold, big) items, drawn by Doc_PrintPage.
         Private Class Item
             Public Text As String
             Public Rect As RectangleF
@@ -172,7 +165,7 @@ Namespace Global.C1.C1Report
         Private Function LayoutPage(ByVal g As Graphics, ByVal bounds As RectangleF, ByVal page As Integer, ByVal rowsData As DataRow(), ByRef nextRow As Integer) As List(Of Item)
             Dim items As New List(Of Item)
             Dim y As Single = bounds.Top
-            Dim lineH As Single = 18
+            Dim lineH As Single
             Using fBig As New Font("Arial", 14, FontStyle.Bold), fText As New Font("Arial", 9)
                 lineH = fText.GetHeight(g) + 4
                 If _title <> "" Then

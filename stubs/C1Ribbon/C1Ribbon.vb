@@ -30,17 +30,6 @@ Namespace Global.C1.Win.C1Ribbon
             mChanged()
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
-            item.Owner = mOwner
-            MyBase.SetItem(index, item)
-            mChanged()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            MyBase.RemoveItem(index)
-            mChanged()
-        End Sub
-
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
             mChanged()
@@ -125,6 +114,17 @@ Namespace Global.C1.Win.C1Ribbon
 
         Protected MustOverride Function CreateHost() As Control
 
+        ''' <summary>The flat, self-sizing button of a ribbon button or menu.</summary>
+        Friend Shared Function FlatButton() As Button
+            Dim b As New Button
+            b.FlatStyle = FlatStyle.Flat
+            b.FlatAppearance.BorderSize = 0
+            b.AutoSize = True
+            b.AutoSizeMode = AutoSizeMode.GrowAndShrink
+            b.MinimumSize = New Size(0, 24)
+            Return b
+        End Function
+
         Protected Overridable Sub ShowText()
             mHost.Text = mText
         End Sub
@@ -154,21 +154,16 @@ Namespace Global.C1.Win.C1Ribbon
         Inherits RibbonItem
 
         Protected Overrides Function CreateHost() As Control
-            Dim b As New Button
-            b.FlatStyle = FlatStyle.Flat
-            b.FlatAppearance.BorderSize = 0
-            b.AutoSize = True
-            b.AutoSizeMode = AutoSizeMode.GrowAndShrink
+            Dim b As Button = FlatButton()
             b.Height = 24
-            b.MinimumSize = New Size(0, 24)
             b.Padding = New Padding(2, 0, 2, 0)
             AddHandler b.Click, Sub() OnClick()
             Return b
         End Function
     End Class
 
-    ''' <summary>A button dropping down a menu of its items.</summary>
-    Public Class RibbonMenu
+    ''' <summary>An item holding items (menu, toolbar, group), laid out again when they change.</summary>
+    Public MustInherit Class RibbonItemHolder
         Inherits RibbonItem
 
         Private mItems As RibbonItemCollection
@@ -179,14 +174,14 @@ Namespace Global.C1.Win.C1Ribbon
                 Return mItems
             End Get
         End Property
+    End Class
+
+    ''' <summary>A button dropping down a menu of its items.</summary>
+    Public Class RibbonMenu
+        Inherits RibbonItemHolder
 
         Protected Overrides Function CreateHost() As Control
-            Dim b As New Button
-            b.FlatStyle = FlatStyle.Flat
-            b.FlatAppearance.BorderSize = 0
-            b.AutoSize = True
-            b.AutoSizeMode = AutoSizeMode.GrowAndShrink
-            b.MinimumSize = New Size(0, 24)
+            Dim b As Button = FlatButton()
             AddHandler b.Click, Sub() DropDown(b)
             Return b
         End Function
@@ -251,7 +246,6 @@ Namespace Global.C1.Win.C1Ribbon
         Inherits RibbonItem
 
         Private mItems As RibbonItemCollection
-        Private mCombo As ComboBox
 
         Public Event SelectedIndexChanged As EventHandler
 
@@ -272,31 +266,16 @@ Namespace Global.C1.Win.C1Ribbon
             End Get
         End Property
 
-        Public Property DropDownStyle As RibbonComboBoxStyle
-            Get
-                Return If(Combo.DropDownStyle = ComboBoxStyle.DropDownList, RibbonComboBoxStyle.DropDownList, RibbonComboBoxStyle.Default)
-            End Get
+        Public WriteOnly Property DropDownStyle As RibbonComboBoxStyle
             Set(ByVal value As RibbonComboBoxStyle)
                 Combo.DropDownStyle = If(value = RibbonComboBoxStyle.DropDownList, ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
             End Set
         End Property
 
-        Public Property SelectedIndex As Integer
+        Public ReadOnly Property SelectedIndex As Integer
             Get
                 Return Combo.SelectedIndex
             End Get
-            Set(ByVal value As Integer)
-                Combo.SelectedIndex = value
-            End Set
-        End Property
-
-        Public Property SelectedItem As RibbonItem
-            Get
-                Return CType(Combo.SelectedItem, RibbonItem)
-            End Get
-            Set(ByVal value As RibbonItem)
-                Combo.SelectedIndex = Items.IndexOf(value)
-            End Set
         End Property
 
         Public Overrides Property Text As String
@@ -315,10 +294,10 @@ Namespace Global.C1.Win.C1Ribbon
         End Property
 
         Protected Overrides Function CreateHost() As Control
-            mCombo = New ComboBox
-            mCombo.Width = 120
-            AddHandler mCombo.SelectedIndexChanged, Sub() RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
-            Return mCombo
+            Dim cb As New ComboBox
+            cb.Width = 120
+            AddHandler cb.SelectedIndexChanged, Sub() RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
+            Return cb
         End Function
 
         Protected Overrides Sub ShowText()
@@ -389,16 +368,7 @@ Namespace Global.C1.Win.C1Ribbon
 
     ''' <summary>A row of items inside a group.</summary>
     Public Class RibbonToolBar
-        Inherits RibbonItem
-
-        Private mItems As RibbonItemCollection
-
-        Public ReadOnly Property Items As RibbonItemCollection
-            Get
-                If mItems Is Nothing Then mItems = New RibbonItemCollection(Me, AddressOf LayoutItems)
-                Return mItems
-            End Get
-        End Property
+        Inherits RibbonItemHolder
 
         Protected Overrides Function CreateHost() As Control
             Dim f As New FlowLayoutPanel
@@ -422,18 +392,10 @@ Namespace Global.C1.Win.C1Ribbon
 
     ''' <summary>A captioned panel of items, standing in columns of up to three.</summary>
     Public Class RibbonGroup
-        Inherits RibbonItem
+        Inherits RibbonItemHolder
 
-        Private mItems As RibbonItemCollection
         Private mCaption As Label
         Friend Const GroupHeight As Integer = 100
-
-        Public ReadOnly Property Items As RibbonItemCollection
-            Get
-                If mItems Is Nothing Then mItems = New RibbonItemCollection(Me, AddressOf LayoutItems)
-                Return mItems
-            End Get
-        End Property
 
         Protected Overrides Function CreateHost() As Control
             Dim p As New Panel

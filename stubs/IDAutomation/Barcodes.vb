@@ -121,8 +121,6 @@ Namespace Global.IDAutomation.Windows.Forms.LinearBarCode
 
         Public Enum Resolutions
             Screen = 0
-            Printer = 1
-            Custom = 2
         End Enum
 
         Public Enum Symbologies
@@ -131,9 +129,6 @@ Namespace Global.IDAutomation.Windows.Forms.LinearBarCode
 
         Public Enum Code128CharacterSets
             Auto = 0
-            A = 1
-            B = 2
-            C = 3
         End Enum
 
         Public Enum RotationAngles
@@ -153,7 +148,7 @@ Namespace Global.IDAutomation.Windows.Forms.LinearBarCode
         Public Property TopMarginCM As Single = 0
         Public Property BarHeightCM As Single = 1
         ''' <summary>Width of the narrowest bar.</summary>
-        Public Property XDimensionCM As Single = 0.03
+        Private Const XDimensionCM As Single = 0.03
 
         Private _data As String = ""
         Private _angle As RotationAngles = RotationAngles._0
@@ -207,8 +202,6 @@ Namespace Global.IDAutomation.Windows.Forms.DataMatrixBarcode
 
         Public Enum Resolutions
             Screen = 0
-            Printer = 1
-            Custom = 2
         End Enum
 
         Public Enum RotationAngles

@@ -73,10 +73,8 @@ Namespace Global.ADOX
         ''' <summary>Case-insensitive; a missing table throws, as in ADOX.</summary>
         Default Public ReadOnly Property Item(name As String) As Table
             Get
-                For Each strName As String In Names()
-                    If String.Equals(strName, name, StringComparison.OrdinalIgnoreCase) Then
-                        Return New Table With {.Name = strName, .ParentCatalog = tCat, .Stored = True}
-                    End If
+                For Each tbl As Table In Me
+                    If String.Equals(tbl.Name, name, StringComparison.OrdinalIgnoreCase) Then Return tbl
                 Next
                 Throw New IndexOutOfRangeException("Item cannot be found in the collection corresponding to the requested name or ordinal: " & name)
             End Get

@@ -11,7 +11,7 @@ Namespace Global.OpenNETCF.Desktop.Communication
 
     Public Class RAPI
 
-        Public Const DeviceFolderVariable As String = "VELVATIA_DEVICE_DIR"
+        Private Const DeviceFolderVariable As String = "VELVATIA_DEVICE_DIR"
         Private Const AppFolder As String = "\program files\dalritro mobile\"
 
         Private mConnected As Boolean = False

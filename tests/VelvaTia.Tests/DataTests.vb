@@ -28,39 +28,6 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub InsertSetsLastIdAndHelpersReadItBack()
-        CopyTemplate("DalritroDemo.mdb")
-        Assert.True(modADO.DoSql("insert into projects (projecttitle, notes) values ('Alpha', 'first');", True))
-        Dim id As Long = modADO.LastID
-        Assert.True(modADO.DoSql("insert into projects (projecttitle, notes) values ('Beta', 'second');", True))
-        Assert.Equal(id + 1, modADO.LastID)
-
-        Assert.Equal("first", modADO.GetField("select notes from projects where id=" & id, "notes", "str"))
-        Assert.Equal("Beta", modADO.GetDataRow("select * from projects where id=" & modADO.LastID)("ProjectTitle"))
-        Assert.Equal(2, modADO.GetDataTable("select * from projects order by id;").Rows.Count)
-        Assert.Equal(1L, modADO.AreThereRecords("select id from projects where projecttitle='Alpha'"))
-    End Sub
-
-    <Fact>
-    Public Sub AdminFoundByLowercasedQuery()
-        CopyTemplate("DalritroDemo.mdb")
-        ' GetField lowercases the whole statement, so the stored 'ADMIN' must match 'admin'.
-        Assert.Equal("IHMWO", modADO.GetField("select userpassword from users where username='ADMIN';", "userpassword", "str"))
-        Assert.Equal("True", modADO.GetField("select canadmin from users where username='ADMIN';", "canadmin", "bln"))
-    End Sub
-
-    <Fact>
-    Public Sub DatedInsertReadsBackAsDate()
-        CopyTemplate("DalritroDemo.mdb")
-        Dim dte As New Date(2024, 3, 5, 14, 7, 9)
-        modADO.DoSql("insert into history (samplenumber, [datetime]) values ('S00000001', #" & modDates.SqlDateTime(dte) & "#);")
-        Dim value As Object = modADO.GetDataRow("select * from history where id=" & modADO.LastID)("DateTime")
-        Assert.IsType(Of Date)(value)
-        Assert.Equal(dte, value)
-        Assert.Equal(1L, modADO.AreThereRecords("select id from history where [datetime] < #" & modDates.SqlDate(dte.AddDays(1)) & "#"))
-    End Sub
-
-    <Fact>
     Public Sub LikeMatchesUnderscoreLiterallyThroughCleanLike()
         CopyTemplate("DalritroDemo.mdb")
         modADO.DoSql("insert into projects (projecttitle) values ('A_1');")

@@ -3,27 +3,19 @@ Imports System.Drawing
 Imports VelvaTia
 
 ''' <summary>
-''' Label jobs (design, export/import, sample and test labels) on a copy of the demo template,
-''' started behind the licence check. Pages are drawn by modPrinting's own page handler onto a
-''' 300 dpi bitmap (Mono's PrintDocument needs an installed printer) and read back with ZXing.
+''' Label jobs (design, export/import, sample and test labels) on a copy of the demo template
+''' (JobTest). Pages are drawn by modPrinting's own page handler onto a 300 dpi bitmap (Mono's
+''' PrintDocument needs an installed printer) and read back with ZXing.
 ''' </summary>
 <Collection("VelvaTia module state")>
 Public Class LabelTests
-    Implements IDisposable
+    Inherits JobTest
 
-    Private ReadOnly dbFile As String = Path.Combine(Path.GetTempPath(), "vt-labels-" & Guid.NewGuid().ToString("N") & ".mdb")
     Private ReadOnly xmlFile As String = Path.Combine(Path.GetTempPath(), "vt-label-" & Guid.NewGuid().ToString("N") & ".xml")
 
-    Public Sub New()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "DalritroDemo.mdb"), dbFile)
-        modADO.DbType = "ACCESS"
-        modADO.AccessConnString = modADO.AccessConnection & dbFile & modADO.AccessPassword
-        modMain.CurrentUser = "ADMIN"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(dbFile)
+    Public Overrides Sub Dispose()
         File.Delete(xmlFile)
+        MyBase.Dispose()
     End Sub
 
     ' A 50 x 25 mm sample label: a Code128 and a Data Matrix of the sample number and a fixed text.
@@ -39,13 +31,6 @@ Public Class LabelTests
         Dim el As New DalritroLabel.Element With {.LabelName = label, .Type = type, .X = x, .Y = y, .Height = height, .PointSize = points, .Tag = tag, .Font = font, .FixedData = fixed, .DataField = field}
         el.Insert()
     End Sub
-
-    Private Function NewSample() As String
-        modADO.DoSql("insert into samples (location, batchnumber, sampletype, measurement, introdatetime, bookinout, project) values ('Dalritro', 'B7', 'Blood', 'ml', #2026/01/01#, 'IN', 'Demo');", True)
-        Dim sn As String = "S" & Format(modADO.LastID, "00000000")
-        modADO.DoSql("update samples set samplenumber='" & sn & "' where id=" & modADO.LastID & ";", True)
-        Return sn
-    End Function
 
     ' Runs modPrinting's own page handler on g with the state PrintLabel sets, because Mono's
     ' PrintDocument needs an installed printer.
@@ -123,7 +108,7 @@ Public Class LabelTests
     <Fact>
     Public Sub SampleLabelBarcodesDecodeToTheSampleNumberAndHistoryIsWritten()
         MakeLabel("Tube")
-        Dim sn As String = NewSample()
+        Dim sn As String = "S" & Format(NewSample("Demo", "IN"), "00000000")
 
         Assert.Equal({sn, sn}, PrintedCodes("Tube", sn & ",", False))
         Assert.Equal(1, modADO.AreThereRecords("select id from history where samplenumber='" & sn & "' and actiontype='Label' and sampleaction='Label Printed';"))

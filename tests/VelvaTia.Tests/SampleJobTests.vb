@@ -3,9 +3,10 @@ Imports System.Reflection
 Imports VelvaTia
 
 ''' <summary>
-''' Set-up shared by the sample and admin job tests: a copy of the demo template, DbType and the
-''' Access connection string set behind the licence check, user ADMIN, and a timer that answers
-''' the modal dialogs (queued per form type) and message boxes (with Answer) the jobs show.
+''' Set-up shared by the job tests (main window, samples, admin, labels, handheld): a copy of the
+''' demo template, DbType and the Access connection string set behind the licence check, user ADMIN,
+''' and a timer that answers the modal dialogs (queued per form type) and message boxes (with Answer)
+''' the jobs show.
 ''' </summary>
 Public MustInherit Class JobTest
     Implements IDisposable
@@ -17,6 +18,7 @@ Public MustInherit Class JobTest
     Private WithEvents tmr As New Timer With {.Interval = 50}
     Private waited As Integer
     Private ReadOnly seen As New Dictionary(Of Form, Integer)
+    Private mainWindow As Form1
 
     Public Sub New()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "DalritroDemo.mdb"), db)
@@ -28,6 +30,10 @@ Public MustInherit Class JobTest
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         tmr.Stop()
+        If mainWindow IsNot Nothing Then
+            Application.RemoveMessageFilter(mainWindow)
+            mainWindow.Dispose()
+        End If
         Try
             File.Delete(db)
         Catch
@@ -93,6 +99,32 @@ Public MustInherit Class JobTest
                                   d.txtInput.Text = text
                                   d.cmdOK.PerformClick()
                               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The main window as Form1_Load leaves it (its polling timers off), showing the first location.
+    ''' The test host's StartupPath is not the output folder, so GetImageList reports the icon files
+    ''' missing in message boxes; the timer answers them.
+    ''' </summary>
+    Protected Function OpenMainWindow() As Form1
+        ' Keeps xunit's own synchronisation context on the test thread.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        mainWindow = New Form1()
+        mainWindow.tmrLocations.Enabled = False
+        mainWindow.tmrSamples.Enabled = False
+        Dim h As IntPtr = mainWindow.Handle
+        mainWindow.SettingUp = False
+        Run(mainWindow, "SetLocations")
+        Run(mainWindow, "FillProjectCombo")
+        mainWindow.radList.Checked = True ' as Form1_Load
+        SelectNode(mainWindow.treLocations.Nodes(0))
+        Return mainWindow
+    End Function
+
+    '''<summary>Selects a node of the main window's location tree as a click does.</summary>
+    Protected Sub SelectNode(ByVal n As TreeNode)
+        mainWindow.treLocations.SelectedNode = n
+        Run(mainWindow, "treLocations_AfterSelect", mainWindow.treLocations, New TreeViewEventArgs(n))
     End Sub
 
     '''<summary>Answers the next InputBox (a plain Form with a text box on Mono) with this text.</summary>
@@ -161,22 +193,7 @@ Public Class SampleJobTests
     Public Sub New()
         modADO.DoSql("insert into sampletypes (sampletype) values ('BLOOD');", True)
         projectId = AddProject("P1")
-        f = New Form1()
-        f.tmrLocations.Enabled = False
-        f.tmrSamples.Enabled = False
-        Dim h As IntPtr = f.Handle
-        f.SettingUp = False
-        Run(f, "SetLocations")
-        Run(f, "FillProjectCombo")
-        f.radList.Checked = True ' as Form1_Load
-        f.treLocations.SelectedNode = f.treLocations.Nodes(0)
-        Run(f, "treLocations_AfterSelect", f.treLocations, New TreeViewEventArgs(f.treLocations.Nodes(0)))
-    End Sub
-
-    Public Overrides Sub Dispose()
-        Application.RemoveMessageFilter(f)
-        f.Dispose()
-        MyBase.Dispose()
+        f = OpenMainWindow()
     End Sub
 
     <Fact>
@@ -259,6 +276,16 @@ Public Class SampleJobTests
         modLocks.LockRecord("S" & Format(id, "00000000"), "Sample")
         Run(f, "BookOut", New Long() {id})
         Assert.Equal("IN", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+    End Sub
+
+    <Fact>
+    Public Sub HistoryListsTheSampleActions()
+        Dim id As Long = NewSample("P1", "IN")
+        Run(f, "BookOut", New Long() {id})
+        Dim h As New frmHistory With {.SampleID = "S" & Format(id, "00000000")}
+        h.Show()
+        Application.DoEvents()
+        Assert.Equal(2, h.grdHistory.Rows.Count) ' header row and the book out
     End Sub
 
     <Fact>
@@ -349,9 +376,7 @@ Public Class SampleJobTests
 
     ''' <summary>Shows the samples of a top-level location as a click in the tree does.</summary>
     Private Sub ShowLocation(ByVal name As String)
-        Dim n As TreeNode = f.treLocations.Nodes.Cast(Of TreeNode)().First(Function(x) x.Text = name)
-        f.treLocations.SelectedNode = n
-        Run(f, "treLocations_AfterSelect", f.treLocations, New TreeViewEventArgs(n))
+        SelectNode(f.treLocations.Nodes.Cast(Of TreeNode)().First(Function(x) x.Text = name))
     End Sub
 
     ''' <summary>Selects the grid rows of these samples; the first becomes the current row.</summary>
@@ -365,14 +390,4 @@ Public Class SampleJobTests
     Private Function GridIDs() As Long()
         Return Enumerable.Range(f.grdSamples.Rows.Fixed, f.grdSamples.Rows.Count - f.grdSamples.Rows.Fixed).Select(Function(r) CLng(f.grdSamples(r, "ID"))).ToArray()
     End Function
-
-    <Fact>
-    Public Sub HistoryListsTheSampleActions()
-        Dim id As Long = NewSample("P1", "IN")
-        Run(f, "BookOut", New Long() {id})
-        Dim h As New frmHistory With {.SampleID = "S" & Format(id, "00000000")}
-        h.Show()
-        Application.DoEvents()
-        Assert.Equal(2, h.grdHistory.Rows.Count) ' header row and the book out
-    End Sub
 End Class
