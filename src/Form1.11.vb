@@ -526,6 +526,21 @@ Partial Public Class Form1
     Private Sub bgwSamples_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwSamples.DoWork
         'If locked, wait a bit...
         If Working Then Exit Sub
+        Dim SamplesList As String = SamplesFingerprint()
+
+        If SamplesList <> bgwLastSampleCheck Then
+            'Need to update the data in the grid, or close down the form...
+            GetSamples()
+            bgwLastSampleCheck = SamplesList
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The fingerprint of the current location's samples that the poll compares with the last one
+    ''' (SetLastSampleCheck stores it after the user's own changes).
+    ''' </summary>
+    Private Function SamplesFingerprint() As String
         Dim SamplesList As String = ""
         ' An empty location gives an empty fingerprint. VB compares Nothing equal to "", so the
         ' first poll of an empty location does not reload.
@@ -545,13 +560,7 @@ Partial Public Class Form1
             Next
             dt = Nothing
         End If
-
-        If SamplesList <> bgwLastSampleCheck Then
-            'Need to update the data in the grid, or close down the form...
-            GetSamples()
-            bgwLastSampleCheck = SamplesList
-        End If
-
-    End Sub
+        Return SamplesList
+    End Function
 
 End Class

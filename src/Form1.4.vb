@@ -40,21 +40,11 @@ Partial Public Class Form1
     End Class
 
     ''' <summary>
-    ''' Builds the fingerprint of the current location's samples exactly as bgwSamples_DoWork does
-    ''' and stores it, so the poll does not reload for the user's own changes.
+    ''' Stores the fingerprint of the current location's samples, so the poll (bgwSamples_DoWork)
+    ''' does not reload for the user's own changes.
     ''' </summary>
     Public Sub SetLastSampleCheck()
-        Dim SamplesList As String = ""
-        If AreThereRecords("select id from samples where location='" & SqlTxt(LocationSelected) & "';") > 0 Then
-            Dim dt As DataTable = GetDataTable("select * from samples where location='" & SqlTxt(LocationSelected) & "' order by samplenumber;")
-            For Each dr As DataRow In dt.Rows
-                For c As Integer = 1 To 38
-                    SamplesList &= dr.Item(c).ToString
-                Next
-            Next
-            dt = Nothing
-        End If
-        bgwLastSampleCheck = SamplesList
+        bgwLastSampleCheck = SamplesFingerprint()
     End Sub
 
     ''' <summary>
