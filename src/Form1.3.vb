@@ -131,7 +131,9 @@ Partial Public Class Form1
 
     Private Function GetProjectID(ByVal strProject As String) As Integer
         If strProject = "(All)" Or strProject = "" Then Return 0
-        Return GetField("select id from projects where projecttitle='" & SqlTxt(strProject) & "';", "id", "int", False)
+        Dim dt As DataTable = DoParamSql("select id from projects where projecttitle=@p0;", strProject)
+        If dt.Rows.Count = 0 Then Return 0
+        Return CInt(dt.Rows(0)("id"))
     End Function
 
     Private Sub chkRetired_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRetired.CheckedChanged
@@ -215,7 +217,7 @@ Partial Public Class Form1
             Case "Project"
                 lblRptFilterCriteria.Text = "Project"
                 cboRptFilter.Items.Clear()
-                For Each dr As DataRow In GetDataTable("select project from projectusers where username='" & SqlTxt(CurrentUser) & "' order by project;").Rows
+                For Each dr As DataRow In DoParamSql("select project from projectusers where username=@p0 order by project;", CurrentUser).Rows
                     cboRptFilter.Items.Add(dr("project").ToString)
                 Next
             Case "Tech"

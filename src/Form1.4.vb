@@ -53,7 +53,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub SetMenus()
         Dim dr As DataRow = Nothing
-        If CurrentUser <> "" Then dr = GetDataRow("select * from users where username='" & SqlTxt(CurrentUser) & "';", True)
+        If CurrentUser <> "" Then
+            Dim dt As DataTable = DoParamSql("select * from users where username=@p0;", CurrentUser)
+            If dt.Rows.Count > 0 Then dr = dt.Rows(0)
+        End If
 
         Dim bAdmin As Boolean = UserCan(dr, "canadmin")
         rbgrpConfig.Visible = bAdmin
@@ -125,7 +128,7 @@ Partial Public Class Form1
         Try
             UnreadMessages = 0
             If CurrentUser <> "" Then
-                UnreadMessages = AreThereRecords("select id from messages where username='" & SqlTxt(CurrentUser) & "' and messageread=0;")
+                UnreadMessages = DoParamSql("select id from messages where username=@p0 and messageread=0;", CurrentUser).Rows.Count
             End If
             If UnreadMessages > 0 Then
                 MessageFlash = True

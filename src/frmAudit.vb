@@ -118,7 +118,7 @@ Public Class frmAudit
         Next
 
         ' The audit is no longer offered for sending to the portable (lblLocations lists open ones).
-        DoSql("update audits set status='Closed' where id=" & auditid & ";", False)
+        DoParamSql("update audits set status='Closed' where id=@p0;", CInt(auditid))
 
         pb.Visible = False
 

@@ -202,7 +202,8 @@ Partial Public Class frmSplitSample
         End If
         ' Only SQL databases track sub locations; a box (type 7) needs a free one per child.
         If DbType = "MSSQL" Or DbType = "MYSQL" Then
-            bBox = (GetField("select locationtype from locations where longlocation='" & SqlTxt(cboLocation.Text) & "';", "locationtype", "int", False) = 7)
+            Dim dtLoc As DataTable = DoParamSql("select locationtype from locations where longlocation=@p0;", cboLocation.Text)
+            bBox = (dtLoc.Rows.Count > 0 AndAlso GetDBDoubleValue(dtLoc.Rows(0), "locationtype", 0) = 7)
             If bBox AndAlso GetFreeSubLocations(cboLocation.Text) < intSplit Then
                 MsgBox("There are not enough free sub locations in this location!", MsgBoxStyle.OkOnly, "Cannot split sample!")
                 Exit Sub
@@ -223,11 +224,8 @@ Partial Public Class frmSplitSample
             End If
         End If
 
-        Dim Mass As String = "0"
-        If txtMass.Text.Length > 0 AndAlso IsNumeric(txtMass.Text) Then Mass = txtMass.Text
-        ' Access delimits dates with #
-        Dim D As String = "'"
-        If DbType = "ACCESS" Then D = "#"
+        Dim Mass As Double = 0
+        If txtMass.Text.Length > 0 AndAlso IsNumeric(txtMass.Text) Then Mass = CDbl(txtMass.Text)
         Dim bChildIn As Boolean = CBool(GetField("select splitchildin from settings;", "splitchildin", "bln", False))
 
         pBar.Maximum = intSplit + 1
@@ -238,38 +236,36 @@ Partial Public Class frmSplitSample
             strSub = ""
             If bBox Then
                 lngSub = getNextFreeSubLocation(cboLocation.Text)
-                strSub = GetField("select xy from sublocations where id=" & lngSub & ";", "xy", "str", False)
+                strSub = DoParamSql("select xy from sublocations where id=@p0;", CInt(lngSub)).Rows(0)("xy").ToString
             End If
 
             ' The samplenumber 'x' is a placeholder until the id is known (as frmSample adds samples).
-            Sql = "insert into samples (project, samplenumber, sampletype, batchnumber, externalref, mass, measurement, " & _
-                "introdatetime, location, "
-            If DbType <> "ACCESS" Then Sql &= "sublocation, "
-            Sql &= "bookinout, lastbookout, notes, reagent, parent, retired, disposed, " & _
+            Dim cols As String = "project, samplenumber, sampletype, batchnumber, externalref, mass, measurement, introdatetime, location, "
+            Dim values As New List(Of Object) From {lblProject.Text, "x", cboSampleTypes.Text, lblBatchNumber.Text, "", Mass, cboMeasurement.Text, Today, cboLocation.Text}
+            If DbType <> "ACCESS" Then
+                cols &= "sublocation, "
+                values.Add(strSub)
+            End If
+            cols &= "bookinout, lastbookout, notes, reagent, parent, retired, disposed, " & _
                 "user01, user02, user03, user04, user05, user06, user07, user08, user09, user10, " & _
-                "user11, user12, user13, user14, user15, user16, user17, user18, user19, user20) values (" & _
-                "'" & SqlTxt(lblProject.Text) & "', 'x', '" & SqlTxt(cboSampleTypes.Text) & "', '" & SqlTxt(lblBatchNumber.Text) & "', '', " & _
-                Mass & ", '" & SqlTxt(cboMeasurement.Text) & "', " & D & SqlDate(Now) & D & ", '" & SqlTxt(cboLocation.Text) & "', "
-            If DbType <> "ACCESS" Then Sql &= "'" & SqlTxt(strSub) & "', "
-            Sql &= "'OUT', " & D & SqlDate(Now) & D & ", '" & SqlTxt(txtNotes.Text) & "', " & Val(txtReAgent.Text) & ", '" & SqlTxt(strParent) & "', 0, 0, " & _
-                "'" & SqlTxt(cboUser01.Text) & "', '" & SqlTxt(cboUser02.Text) & "', '" & SqlTxt(cboUser03.Text) & "', '" & SqlTxt(cboUser04.Text) & "', '" & SqlTxt(cboUser05.Text) & "', " & _
-                "'" & SqlTxt(cboUser06.Text) & "', '" & SqlTxt(cboUser07.Text) & "', '" & SqlTxt(cboUser08.Text) & "', '" & SqlTxt(cboUser09.Text) & "', '" & SqlTxt(cboUser10.Text) & "', " & _
-                "'" & SqlTxt(txtUser11.Text) & "', '" & SqlTxt(txtUser12.Text) & "', '" & SqlTxt(txtUser13.Text) & "', '" & SqlTxt(txtUser14.Text) & "', '" & SqlTxt(txtUser15.Text) & "', " & _
-                Val(txtUser16.Text) & ", " & Val(txtUser17.Text) & ", " & Val(txtUser18.Text)
-            If dpkUser19.Checked Then Sql &= ", " & D & SqlDate(dpkUser19.Value.ToShortDateString) & D Else Sql &= ", null"
-            If dpkUser20.Checked Then Sql &= ", " & D & SqlDate(dpkUser20.Value.ToShortDateString) & D Else Sql &= ", null"
-            Sql &= ");"
-            DoSql(Sql, False)
+                "user11, user12, user13, user14, user15, user16, user17, user18, user19, user20"
+            values.AddRange(New Object() {"OUT", Today, txtNotes.Text, Val(txtReAgent.Text), strParent, 0, 0, _
+                cboUser01.Text, cboUser02.Text, cboUser03.Text, cboUser04.Text, cboUser05.Text, _
+                cboUser06.Text, cboUser07.Text, cboUser08.Text, cboUser09.Text, cboUser10.Text, _
+                txtUser11.Text, txtUser12.Text, txtUser13.Text, txtUser14.Text, txtUser15.Text, _
+                Val(txtUser16.Text), Val(txtUser17.Text), Val(txtUser18.Text), _
+                If(dpkUser19.Checked, CObj(dpkUser19.Value.Date), Nothing), If(dpkUser20.Checked, CObj(dpkUser20.Value.Date), Nothing)})
+            DoParamSql("insert into samples (" & cols & ") values (" & String.Join(", ", Enumerable.Range(0, values.Count).Select(Function(i) "@p" & i)) & ");", values.ToArray())
 
             strChild = "S" & Format(LastID, "00000000")
-            DoSql("update samples set samplenumber='" & SqlTxt(strChild) & "' where id=" & LastID & ";", False)
-            If bBox Then DoSql("update sublocations set samplenumber='" & strChild & "' where id=" & lngSub & ";", False)
+            DoParamSql("update samples set samplenumber=@p0 where id=@p1;", strChild, CInt(LastID))
+            If bBox Then DoParamSql("update sublocations set samplenumber=@p0 where id=@p1;", strChild, CInt(lngSub))
 
             AddHistory(strChild, "Split", "Sample generated from parent " & strParent, "", "")
             AddHistory(strParent, "Split", "Sample used to generate child: " & strChild, "", "")
 
             If bChildIn Then
-                DoSql("update samples set bookinout='IN', lastbookin=" & D & SqlDate(Now) & D & " where samplenumber='" & SqlTxt(strChild) & "';", False)
+                DoParamSql("update samples set bookinout='IN', lastbookin=@p0 where samplenumber=@p1;", Today, strChild)
                 AddHistory(strChild, "Book in", "Sample automatically booked IN", "", "")
             End If
 
@@ -279,17 +275,17 @@ Partial Public Class frmSplitSample
 
         ' The original sample
         If txtOMass.Text <> "" Then
-            DoSql("update samples set mass=" & txtOMass.Text & ", measurement='" & SqlTxt(cboOMeasurement.Text) & "' where id=" & SampleID & ";", False)
+            DoParamSql("update samples set mass=@p0, measurement=@p1 where id=@p2;", CDbl(txtOMass.Text), cboOMeasurement.Text, CInt(SampleID))
             AddHistory(strParent, "Edit", "Mass after split " & txtOMass.Text & " " & cboOMeasurement.Text, "", "")
         End If
         If optRetireSample.Checked Then
-            DoSql("update samples set retired=1 where id=" & SampleID & ";", False)
+            DoParamSql("update samples set retired=1 where id=@p0;", CInt(SampleID))
             AddHistory(strParent, "Retired", "Sample Retired", "", "")
         End If
         If optDisposeSample.Checked Then
-            DoSql("update samples set disposed=1, location='Dalritro / Disposed', sublocation='', mysamples='' where id=" & SampleID & ";", False)
+            DoParamSql("update samples set disposed=1, location='Dalritro / Disposed', sublocation='', mysamples='' where id=@p0;", CInt(SampleID))
             If DbType = "MSSQL" Or DbType = "MYSQL" Then
-                DoSql("update sublocations set samplenumber=null where samplenumber='" & SqlTxt(strParent) & "';", False)
+                DoParamSql("update sublocations set samplenumber=null where samplenumber=@p0;", strParent)
             End If
             If strReason = "" Then
                 AddHistory(strParent, "Disposed", "Sample Disposed", "", "")
@@ -298,7 +294,7 @@ Partial Public Class frmSplitSample
             End If
         End If
         If CBool(GetField("select splitoriginalin from settings;", "splitoriginalin", "bln", False)) Then
-            DoSql("update samples set bookinout='IN', lastbookin=" & D & SqlDate(Now) & D & " where id=" & SampleID & ";", False)
+            DoParamSql("update samples set bookinout='IN', lastbookin=@p0 where id=@p1;", Today, CInt(SampleID))
             AddHistory(strParent, "Book in", "Sample automatically booked IN", "", "")
         End If
         pBar.Value += 1

@@ -1498,6 +1498,55 @@ Module modADO
     End Function
 
     ''' <summary>
+    ''' Runs a statement whose values are passed as parameters @p0, @p1 ... (as frmArchiveView binds
+    ''' its search values), numbered in the order they stand in the statement because Jet binds by
+    ''' position. A select returns its rows; any other statement returns Nothing and an insert sets
+    ''' LastID as DoSql does. Errors are shown and give Nothing.
+    ''' </summary>
+    Public Function DoParamSql(sql As String, ParamArray values() As Object) As DataTable
+        Dim ds As DataSet = New DataSet
+        Dim bSelect As Boolean = (LCase(Left(sql, 6)) = "select")
+        Dim bInsert As Boolean = (LCase(Left(sql, 6)) = "insert")
+        Try
+            If DbType = "ACCESS" Then
+                Using conN As OleDbConnection = New OleDbConnection(AccessConnString)
+                    conN.Open()
+                    Dim da As OleDbDataAdapter = New OleDbDataAdapter(sql, conN)
+                    For i As Integer = 0 To values.Length - 1
+                        da.SelectCommand.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                    Next
+                    If bSelect Then da.Fill(ds, "tbl") Else da.SelectCommand.ExecuteNonQuery()
+                    If bInsert Then LastID = CLng(New OleDbCommand("SELECT @@IDENTITY", conN).ExecuteScalar)
+                End Using
+            ElseIf DbType = "MSSQL" Then
+                Using conN As SqlConnection = New SqlConnection(MsSqlConnString)
+                    conN.Open()
+                    Dim da As SqlDataAdapter = New SqlDataAdapter(sql, conN)
+                    For i As Integer = 0 To values.Length - 1
+                        da.SelectCommand.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                    Next
+                    If bSelect Then da.Fill(ds, "tbl") Else da.SelectCommand.ExecuteNonQuery()
+                    If bInsert Then LastID = CLng(New SqlCommand("SELECT @@IDENTITY", conN).ExecuteScalar)
+                End Using
+            ElseIf DbType = "MYSQL" Then
+                Using conN As MySqlConnection = New MySqlConnection(MySqlConnString)
+                    conN.Open()
+                    Dim da As MySqlDataAdapter = New MySqlDataAdapter(sql, conN)
+                    For i As Integer = 0 To values.Length - 1
+                        da.SelectCommand.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                    Next
+                    If bSelect Then da.Fill(ds, "tbl") Else da.SelectCommand.ExecuteNonQuery()
+                    If bInsert Then LastID = CLng(New MySqlCommand("SELECT @@IDENTITY", conN).ExecuteScalar)
+                End Using
+            End If
+        Catch ex As Exception
+            MsgBox(ex.ToString & vbCrLf & vbCrLf & sql)
+            Return Nothing
+        End Try
+        Return ds.Tables("tbl")
+    End Function
+
+    ''' <summary>
     ''' Same as DoSql but with no transaction. Errors are always shown and nothing is returned, so
     ''' the caller cannot detect a failure.
     ''' </summary>

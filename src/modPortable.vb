@@ -128,7 +128,7 @@ Module modPortable
         Dim f() As String
         Dim nUpload As Integer = 0
         Dim nAudit As Integer = 0
-        Dim audits As New List(Of Long)
+        Dim audits As New List(Of Integer)
 
         If ConnectPortable() = False Then
             MsgBox("No mobile device is present.", MsgBoxStyle.Exclamation, "Cannot receive data!")
@@ -147,30 +147,29 @@ Module modPortable
                 If f.Length < 6 Then Continue For
                 Dim dte As String = f(0), sn As String = f(1), tech As String = f(5)
                 Dim exc As String = "OK"
-                Dim d As String = "'" & SqlDate(dte) & "'"
-                If DbType = "ACCESS" Then d = "#" & SqlDate(dte) & "#"
-                If AreThereRecords("select id from samples where samplenumber='" & SqlTxt(sn) & "';") = 0 Then
+                Dim d As Date = Convert.ToDateTime(dte)
+                If DoParamSql("select id from samples where samplenumber=@p0;", sn).Rows.Count = 0 Then
                     exc = "Sample does not exist"
                 ElseIf f(2) = "Bookin" Then
-                    DoSql("update samples set bookinout='IN', lastbookin=" & d & " where samplenumber='" & SqlTxt(sn) & "';", False)
+                    DoParamSql("update samples set bookinout='IN', lastbookin=@p0 where samplenumber=@p1;", d.Date, sn)
                     AddPortableHistory(sn, "Book in", "Sample booked IN", tech, dte)
                 ElseIf f(2) = "Bookout" Then
-                    DoSql("update samples set bookinout='OUT', lastbookout=" & d & " where samplenumber='" & SqlTxt(sn) & "';", False)
+                    DoParamSql("update samples set bookinout='OUT', lastbookout=@p0 where samplenumber=@p1;", d.Date, sn)
                     AddPortableHistory(sn, "Book out", "Sample booked OUT", tech, dte)
                 ElseIf f(2) = "Move" Then
                     ' Only the location changes, as in an Access move by the wedge scanner.
-                    DoSql("update samples set location='" & SqlTxt(f(3)) & "' where samplenumber='" & SqlTxt(sn) & "';", False)
+                    DoParamSql("update samples set location=@p0 where samplenumber=@p1;", f(3), sn)
                     AddPortableHistory(sn, "Movement", "Sample moved to " & f(3), tech, dte)
                 ElseIf f(2) = "Retire" Then
-                    DoSql("update samples set retired=" & IIf(DbType = "ACCESS", "true", "1") & " where samplenumber='" & SqlTxt(sn) & "';", False)
+                    DoParamSql("update samples set retired=@p0 where samplenumber=@p1;", True, sn)
                     AddPortableHistory(sn, "Retired", "Sample Retired", tech, dte)
                 Else
                     exc = "Unknown action"
                 End If
                 If DbType = "ACCESS" Then
-                    DoSql("insert into uploaddata ([datetime], samplenumber, action, location, sublocation, technician, [exception], checkinfo) values (#" & SqlDateTime(dte) & "#, '" & SqlTxt(sn) & "', '" & SqlTxt(f(2)) & "', '" & SqlTxt(f(3)) & "', '" & SqlTxt(f(4)) & "', '" & SqlTxt(tech) & "', '" & exc & "', 'Received');", False)
+                    DoParamSql("insert into uploaddata ([datetime], samplenumber, action, location, sublocation, technician, [exception], checkinfo) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, 'Received');", d, sn, f(2), f(3), f(4), tech, exc)
                 Else
-                    DoSql("insert into uploaddata (datetime, samplenumber, action, location, sublocation, technician, exception, checkinfo) values ('" & SqlDateTime(dte) & "', '" & SqlTxt(sn) & "', '" & SqlTxt(f(2)) & "', '" & SqlTxt(f(3)) & "', '" & SqlTxt(f(4)) & "', '" & SqlTxt(tech) & "', '" & exc & "', 'Received');", False)
+                    DoParamSql("insert into uploaddata (datetime, samplenumber, action, location, sublocation, technician, exception, checkinfo) values (@p0, @p1, @p2, @p3, @p4, @p5, @p6, 'Received');", d, sn, f(2), f(3), f(4), tech, exc)
                 End If
                 nUpload += 1
             Next
@@ -183,18 +182,19 @@ Module modPortable
             For Each rec As String In Split(ReadFile(localFile), etx)
                 f = Split(rec, etb)
                 If f.Length < 5 Then Continue For
-                Dim aid As Long = CLng(f(0)), sn As String = f(1)
-                Dim sl As String = GetField("select location from samples where samplenumber='" & SqlTxt(sn) & "';", "location", "str", True)
-                If AreThereRecords("select id from auditdata where auditid=" & aid & " and samplenumber='" & SqlTxt(sn) & "';") = 0 Then
-                    DoSql("insert into auditdata (auditid, samplenumber, location, scanlocation, datetime, technician, checkinfo) values (" & aid & ", '" & SqlTxt(sn) & "', '" & SqlTxt(sl) & "', '" & SqlTxt(f(2)) & "', '" & SqlDateTime(f(3)) & "', '" & SqlTxt(f(4)) & "', 'Scanned');", False)
+                Dim aid As Integer = CInt(f(0)), sn As String = f(1)
+                Dim dtSample As DataTable = DoParamSql("select location from samples where samplenumber=@p0;", sn)
+                Dim sl As String = If(dtSample.Rows.Count = 0, "", dtSample.Rows(0)("location").ToString)
+                If DoParamSql("select id from auditdata where auditid=@p0 and samplenumber=@p1;", aid, sn).Rows.Count = 0 Then
+                    DoParamSql("insert into auditdata (auditid, samplenumber, location, scanlocation, datetime, technician, checkinfo) values (@p0, @p1, @p2, @p3, @p4, @p5, 'Scanned');", aid, sn, sl, f(2), Convert.ToDateTime(f(3)), f(4))
                 Else
-                    DoSql("update auditdata set location='" & SqlTxt(sl) & "', scanlocation='" & SqlTxt(f(2)) & "', datetime='" & SqlDateTime(f(3)) & "', technician='" & SqlTxt(f(4)) & "', exception=null, checkinfo='Scanned' where auditid=" & aid & " and samplenumber='" & SqlTxt(sn) & "';", False)
+                    DoParamSql("update auditdata set location=@p0, scanlocation=@p1, datetime=@p2, technician=@p3, exception=null, checkinfo='Scanned' where auditid=@p4 and samplenumber=@p5;", sl, f(2), Convert.ToDateTime(f(3)), f(4), aid, sn)
                 End If
                 If Not audits.Contains(aid) Then audits.Add(aid)
                 nAudit += 1
             Next
             DeletePortableFile(strMobileAppFolder & "auditdata.dnl")
-            For Each aid As Long In audits
+            For Each aid As Integer In audits
                 modAudit.VerifyAudit(aid)
             Next
         End If

@@ -221,7 +221,8 @@ Namespace Global.System.Data.OleDb
             Dim cmd As New SqliteCommand(JetSql.Translate(CommandText), Connection.Sqlite)
             If Transaction IsNot Nothing Then cmd.Transaction = Transaction.Sqlite
             For Each p As OleDbParameter In Parameters
-                cmd.Parameters.AddWithValue(p.ParameterName, p.Value)
+                ' A Date is stored as the translated date literals are (yyyy-MM-dd HH:mm:ss).
+                cmd.Parameters.AddWithValue(p.ParameterName, If(TypeOf p.Value Is Date, CDate(p.Value).ToString("yyyy-MM-dd HH:mm:ss"), p.Value))
             Next
             Return cmd
         End Function
