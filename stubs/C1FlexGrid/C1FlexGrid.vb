@@ -510,15 +510,18 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             Dim g As Graphics = e.Graphics
+            ' Heights below are taken at 100 dpi, in the page's hundredths of an inch (the Graphics may
+            ' now be in points).
+            C1.C1Report.C1Report.UsePrinterUnits(sender, g)
             Dim area As Rectangle = e.MarginBounds
             Dim font As Font = Me.Font
             Dim titleFont As New Font(font.FontFamily, font.Size + 2, FontStyle.Bold)
             Dim y As Single = area.Top
             If mPrintHeader <> "" Then
                 g.DrawString(mPrintHeader, titleFont, Brushes.Black, area.Left, y)
-                y += titleFont.GetHeight(g) * 1.5F
+                y += titleFont.GetHeight(100) * 1.5F
             End If
-            Dim footerHeight As Single = font.GetHeight(g) * 1.5F
+            Dim footerHeight As Single = font.GetHeight(100) * 1.5F
             Dim cols As New List(Of Column)
             Dim total As Single = 0
             For Each c As Column In mCols
@@ -532,7 +535,7 @@ Namespace Global.C1.Win.C1FlexGrid
             For Each r As Row In mRows
                 If r.Visible AndAlso r.Index >= mRows.Fixed Then lines.Add(r)
             Next
-            Dim rowHeight As Single = font.GetHeight(g) + 4
+            Dim rowHeight As Single = font.GetHeight(100) + 4
             Dim cellFormat As New StringFormat(StringFormatFlags.NoWrap)
             cellFormat.Trimming = StringTrimming.EllipsisCharacter
             Dim scale As Single = 1

@@ -234,6 +234,7 @@ Namespace Global.C1.C1Report
             _page += 1
             Dim rowsData As DataRow() = Rows()
             Dim items As List(Of Item) = LayoutPage(e.Graphics, e.MarginBounds, _page, rowsData, _nextRow)
+            UsePrinterUnits(sender, e.Graphics)
             Using fBig As New Font("Arial", 14, FontStyle.Bold), fText As New Font("Arial", 9), fBold As New Font("Arial", 9, FontStyle.Bold)
                 For Each it As Item In items
                     Dim f As Font = If(it.Big, fBig, If(it.Bold, fBold, fText))
@@ -242,6 +243,17 @@ Namespace Global.C1.C1Report
                 Next
             End Using
             e.HasMorePages = _nextRow < rowsData.Length
+        End Sub
+
+        ''' <summary>
+        ''' Draws a printer's page in points, scaled back to hundredths of an inch: Mono's libgdiplus
+        ''' places and sizes a printer page's text in points whatever the page unit (at 100/72 of its
+        ''' place and size, or dropped when laid out in a rectangle). A preview's page is left as it is.
+        ''' </summary>
+        Friend Shared Sub UsePrinterUnits(ByVal sender As Object, ByVal g As Graphics)
+            If CType(sender, PrintDocument).PrintController.IsPreview Then Return
+            g.PageUnit = GraphicsUnit.Point
+            g.ScaleTransform(0.72F, 0.72F)
         End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
