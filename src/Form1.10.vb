@@ -206,7 +206,7 @@ Partial Public Class Form1
         objArchiveView.ShowDialog()
     End Sub
 
-    Private Sub Reports()
+    Private Sub Reports() Handles RibbonButton9.Click
         If AreThereRecords("select id from company;") = 0 Then
             MsgBox("You must setup your company information before you can print reports.", vbOKOnly, "Cannot view reports!")
         Else

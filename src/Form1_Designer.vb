@@ -702,8 +702,7 @@ Partial Class Form1
         'RibbonButton9
         '
         Me.RibbonButton9.Name = "RibbonButton9"
-        Me.RibbonButton9.Text = "RibbonButton9"
-        Me.RibbonButton9.Visible = False
+        Me.RibbonButton9.Text = "Reports and exports"
         '
         'RibbonButton10
         '

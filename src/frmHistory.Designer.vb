@@ -84,6 +84,7 @@ Partial Class frmHistory
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grdHistory.ColumnInfo = "10,0,0,0,0,105,Columns:"
+        Me.grdHistory.ContextMenu = Me.cmnGrid
         Me.grdHistory.Location = New System.Drawing.Point(4, 44)
         Me.grdHistory.Name = "grdHistory"
         Me.grdHistory.Rows.DefaultSize = 21

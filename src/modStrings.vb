@@ -100,7 +100,8 @@ Module modStrings
     End Function
 
     Public Function CheckReservedChars(strData As String) As Boolean
-        Return True
+        ' False when the text holds any of the reserved characters ' \ % * $ "
+        Return strData.IndexOfAny("'\%*$""".ToCharArray()) < 0
     End Function
 
 End Module

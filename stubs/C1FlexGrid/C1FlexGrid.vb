@@ -701,6 +701,11 @@ Namespace Global.C1.Win.C1FlexGrid
             mView.ContextMenuStrip = ContextMenuStrip
         End Sub
 
+        Protected Overrides Sub OnContextMenuChanged(ByVal e As EventArgs)
+            MyBase.OnContextMenuChanged(e)
+            mView.ContextMenu = ContextMenu
+        End Sub
+
         Private Sub SortBy(ByVal col As Integer)
             mSortAscending = Not (col = mSortCol AndAlso mSortAscending)
             mSortCol = col

@@ -36,6 +36,14 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub ReservedCharsAreRefused()
+        Assert.True(modStrings.CheckReservedChars("ROOM X"))
+        For Each c As Char In "'\%*$"""
+            Assert.False(modStrings.CheckReservedChars("ROOM " & c & "X"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub MissingDatabaseFailsAndIsNotCreated()
         Dim db As String = Path.Combine(folder, "Missing.mdb")
         Directory.CreateDirectory(folder)
