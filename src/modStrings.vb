@@ -100,8 +100,8 @@ Module modStrings
     End Function
 
     Public Function CheckReservedChars(strData As String) As Boolean
-        ' False when the text holds any of the reserved characters ' \ % * $ "
-        Return strData.IndexOfAny("'\%*$""".ToCharArray()) < 0
+        ' RESERVED_CHARS spaces its characters apart; the spaces are not reserved.
+        Return strData.IndexOfAny(Replace(RESERVED_CHARS, " ", "").ToCharArray()) = -1
     End Function
 
 End Module
