@@ -57,9 +57,6 @@ Public Class frmLogon
             Dim changepw As New frmChangePassword
             changepw.UserName = cboUsers.SelectedItem
             changepw.ShowDialog()
-            ' Disposed at once: under Mono the finalizer of a dropped dialog and of its message
-            ' boxes lays out its controls after their fonts are freed, and the program ends.
-            changepw.Dispose()
             Exit Sub
         End If
 
@@ -72,7 +69,6 @@ Public Class frmLogon
                     Dim changepw As New frmChangePassword
                     changepw.UserName = cboUsers.SelectedItem
                     changepw.ShowDialog()
-                    changepw.Dispose()
                     Exit Sub
                 End If
             End If
@@ -97,7 +93,6 @@ Public Class frmLogon
         Dim changepw As New frmChangePassword
         changepw.UserName = cboUsers.SelectedItem
         changepw.ShowDialog()
-        changepw.Dispose()
     End Sub
 
 End Class

@@ -48,6 +48,11 @@ Module modForms
 
         SetHeader(frm)
 
+        ' A closed form lets go of the message boxes it owns (Mono makes the form of the running
+        ' modal loop their owner); else their finalisers and its own lay it out on the finaliser
+        ' thread after its fonts are freed, and the program ends.
+        AddHandler frm.FormClosed, Sub() Array.ForEach(frm.OwnedForms, AddressOf frm.RemoveOwnedForm)
+
     End Sub
 
     ''' <summary>

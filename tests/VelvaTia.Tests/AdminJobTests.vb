@@ -269,4 +269,18 @@ Public Class AdminJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ClosedDialogIsFinalisedSafelyOnceItsFontsAreFreed()
+        Dim d As New frmChangePassword With {.UserName = "ADMIN"}
+        OnDialog(Of frmChangePassword)(Sub(f)
+                                           f.cmdChange.PerformClick()
+                                           f.Close()
+                                       End Sub)
+        d.ShowDialog()
+        Assert.Contains("Cannot change password!", Messages)
+        ' What Mono's finaliser does to the dropped dialog after its font's finaliser has run.
+        d.Font.Dispose()
+        GetType(Form).GetMethod("Dispose", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(Boolean)}, Nothing).Invoke(d, {False})
+    End Sub
 End Class
