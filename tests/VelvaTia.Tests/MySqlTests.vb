@@ -123,14 +123,8 @@ Public Class MySqlTests
     <Fact>
     Public Sub BoxWithSubLocationsAndSampleMovedBetweenSlots()
         If Not fx.Available Then Return
-        Dim f As New Form1()
+        Dim f As Form1 = JobTest.NewMainWindow()
         Try
-            f.tmrLocations.Enabled = False
-            f.tmrSamples.Enabled = False
-            Dim h As IntPtr = f.Handle
-            f.SettingUp = False
-            Run(f, "SetLocations")
-            Run(f, "FillProjectCombo")
             SelectNode(f, f.treLocations.Nodes(0))
             OnDialog(Of frmNewLocation)(Sub(d)
                                             d.txtLocation.Text = "BOX 1"

@@ -109,16 +109,22 @@ Public MustInherit Class JobTest
     Protected Function OpenMainWindow() As Form1
         ' Keeps xunit's own synchronisation context on the test thread.
         WindowsFormsSynchronizationContext.AutoInstall = False
-        mainWindow = New Form1()
-        mainWindow.tmrLocations.Enabled = False
-        mainWindow.tmrSamples.Enabled = False
-        Dim h As IntPtr = mainWindow.Handle
-        mainWindow.SettingUp = False
-        Run(mainWindow, "SetLocations")
-        Run(mainWindow, "FillProjectCombo")
+        mainWindow = NewMainWindow()
         mainWindow.radList.Checked = True ' as Form1_Load
         SelectNode(mainWindow.treLocations.Nodes(0))
         Return mainWindow
+    End Function
+
+    ''' <summary>A new main window with its polling timers off and its locations and projects filled.</summary>
+    Friend Shared Function NewMainWindow() As Form1
+        Dim f As New Form1()
+        f.tmrLocations.Enabled = False
+        f.tmrSamples.Enabled = False
+        Dim h As IntPtr = f.Handle
+        f.SettingUp = False
+        Run(f, "SetLocations")
+        Run(f, "FillProjectCombo")
+        Return f
     End Function
 
     '''<summary>Selects a node of the main window's location tree as a click does.</summary>
