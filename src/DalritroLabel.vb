@@ -96,7 +96,7 @@ Public Class DalritroLabel
 
     ''' <summary>
     ''' Imports one label from an XML file. Returns the saved label ID, 0 if the user declines to
-    ''' overwrite, -1 if the file has no rows, -2 if Save returned 0, and -3 on any other error.
+    ''' overwrite, -1 if the file has no rows, -2 if Save returned 0 or failed, and -3 on any other error.
     ''' </summary>
     Public Function Import(ByVal strLabelFilePath As String) As Integer
         Dim xmlDS As New DataSet
@@ -140,15 +140,15 @@ Public Class DalritroLabel
                     Else
                         i = .Save()
                     End If
-                    If i = 0 Then
+                    If i <= 0 Then
                         Return -2
                     End If
 
                     'Save label elements
                     'first delete existing elements if they exist
                     If bExists Then
-                        ' Old elements are deleted only after the header save returned a non-zero
-                        ' value, so declining or a zero result leaves the existing elements
+                        ' Old elements are deleted only after the header save returned a positive
+                        ' value, so declining or a failed save leaves the existing elements
                         ' untouched. Matching is by name, the same key Save uses.
                         DoSql("DELETE FROM LabelElements WHERE LabelName='" & Replace(Me.Name, "'", "''") & "'", False)
                     End If
