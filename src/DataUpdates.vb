@@ -17,9 +17,9 @@ Public Class DataUpdates
             Try
 
                 tblProjects = GetDataTable("SELECT * FROM Projects")
-                tblUserFields = GetDataTable("SELECT * FROM UserFields")
-                tblDropDown = GetDataTable("SELECT * FROM DropDown")
-                tblColumns = GetDataTable("SELECT * FROM Columns")
+                tblUserFields = GetDataTable("SELECT * FROM UserFields WHERE ProjectID IS NULL")
+                tblDropDown = GetDataTable("SELECT * FROM DropDown WHERE ProjectID IS NULL")
+                tblColumns = GetDataTable("SELECT * FROM Columns WHERE ProjectID IS NULL")
                 tblDefCols = GetDataTable("SELECT * FROM DefaultColumns")
 
                 If tblDefCols.Rows.Count = 0 Then
