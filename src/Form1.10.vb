@@ -164,6 +164,10 @@ Partial Public Class Form1
             Catch ex As Exception
                 MsgBox("There is an error within your SQL statement.", vbOKOnly, "Error in SQL")
             End Try
+            If IsNothing(tblSample) Then
+                grdSamples.Visible = True
+                Exit Sub
+            End If
             tblSample.Columns.Remove("mysamples")
             grdSamples.DataSource = tblSample
             grdSamples.Visible = True
