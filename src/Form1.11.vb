@@ -35,32 +35,35 @@ Partial Public Class Form1
         If SaveCSV.FileName = "" Then Exit Sub
 
         Dim LogFile As New System.IO.StreamWriter(SaveCSV.FileName)
+        Try
 
-        Working = True
-        ' The bar takes one step per grid row, hidden rows included.
-        pBar.Maximum = grdSamples.Rows.Count
-        pBar.Value = 0
-        pBar.Visible = True
+            Working = True
+            ' The bar takes one step per grid row, hidden rows included.
+            pBar.Maximum = grdSamples.Rows.Count
+            pBar.Value = 0
+            pBar.Visible = True
 
-        ' Fixed rows are included from row 0, so the header is exported too. Every row writes a
-        ' line, even a hidden one.
-        For R As Integer = 0 To grdSamples.Rows.Count - 1
-            CSVLine = ""
-            If grdSamples.Rows(R).Visible Then
-                For i As Integer = 0 To grdSamples.Cols.Count - 1
-                    If grdSamples.Cols(i).Visible Then CSVLine = CSVLine & Q & grdSamples.Item(R, i).ToString & Q & D
-                Next
-            End If
-            ' This drops the final delimiter. With Q = """" and D = ", ", the line "a", "b",
-            ' becomes "a", "b".
-            CSVLine = modStrings.GetLeft(CSVLine, Len(CSVLine) - 2)
-            LogFile.WriteLine(CSVLine)
-            pBar.Value += 1
-        Next
+            ' Fixed rows are included from row 0, so the header is exported too. Every row writes a
+            ' line, even a hidden one.
+            For R As Integer = 0 To grdSamples.Rows.Count - 1
+                CSVLine = ""
+                If grdSamples.Rows(R).Visible Then
+                    For i As Integer = 0 To grdSamples.Cols.Count - 1
+                        If grdSamples.Cols(i).Visible Then CSVLine = CSVLine & Q & Convert.ToString(grdSamples.Item(R, i)) & Q & D
+                    Next
+                End If
+                ' This drops the final delimiter. With Q = """" and D = ", ", the line "a", "b",
+                ' becomes "a", "b".
+                CSVLine = modStrings.GetLeft(CSVLine, Len(CSVLine) - 2)
+                LogFile.WriteLine(CSVLine)
+                pBar.Value += 1
+            Next
 
-        pBar.Visible = False
+            pBar.Visible = False
 
-        LogFile.Close()
+        Finally
+            LogFile.Close()
+        End Try
         LogFile = Nothing
 
         MsgBox("Export complete.", , "Export complete")
@@ -481,23 +484,26 @@ Partial Public Class Form1
         If bgwLastLocation = "" Then bgwLastLocation = LocationList
 
         If LocationList <> bgwLastLocation Then
-            If MsgBox("The location structure has changed." & vbCrLf & vbCrLf & "Click OK to re-load the location structure.", , "Location structure change!") Then
-                GetLocations()
-            End If
-            bgwLastLocation = LocationList
-            'See if the current location list has gone...
-            If AreThereRecords("select id from locations where longlocation='" & SqlTxt(LocationSelected) & "';") = 0 Then
-                'Location has gone!
-                'Revert to top of tree!
-                MsgBox("The location you were viewing has changed.", , "Location structure change!")
-                ' When the viewed location no longer exists, the view falls back to the tree root.
-                LocationSelected = "Dalritro"
-                GetCurrentFullLocation()
-                GetSamples()
-            End If
-
+            Me.Invoke(New Action(Of String)(AddressOf ReloadChangedLocations), LocationList)
         End If
 
+    End Sub
+
+    Private Sub ReloadChangedLocations(ByVal LocationList As String)
+        If MsgBox("The location structure has changed." & vbCrLf & vbCrLf & "Click OK to re-load the location structure.", , "Location structure change!") Then
+            GetLocations()
+        End If
+        bgwLastLocation = LocationList
+        'See if the current location list has gone...
+        If AreThereRecords("select id from locations where longlocation='" & SqlTxt(LocationSelected) & "';") = 0 Then
+            'Location has gone!
+            'Revert to top of tree!
+            MsgBox("The location you were viewing has changed.", , "Location structure change!")
+            ' When the viewed location no longer exists, the view falls back to the tree root.
+            LocationSelected = "Dalritro"
+            GetCurrentFullLocation()
+            GetSamples()
+        End If
     End Sub
     ''' <summary>
     ''' Calling this after the user's own location edits stores the new fingerprint, so the poll
