@@ -160,6 +160,8 @@ Partial Public Class Form1
             GettingLocations = False
         Catch e As Exception
             MsgBox(e.ToString & vbNewLine & vbNewLine & SERow)
+            treLocations.Visible = True
+            GettingLocations = False
         End Try
     End Sub
 
