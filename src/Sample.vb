@@ -125,6 +125,7 @@ Public Class Sample
 
     Public Function GetSamples(alngSampleID() As Long) As List(Of Sample)
         Dim strIDs As String = ""
+        If alngSampleID.Length = 0 Then Return New List(Of Sample)
         'create a comma separated list of sample IDs
         For i As Integer = 0 To alngSampleID.Length - 1
             strIDs &= alngSampleID(i) & ", "
@@ -161,12 +162,12 @@ Public Class Sample
                 "sampletype='" & ConvertDBString(.Type, "") & "'," & _
                 "externalref='" & ConvertDBString(.ExternalRef, "") & "'," & _
                 "batchnumber='" & ConvertDBString(.BatchNumber, "") & "'," & _
-                "mass=" & .Mass & "," & _
+                "mass=" & .Mass.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
                 "measurement='" & ConvertDBString(.MassUnit, "") & "'," & _
                 "location='" & ConvertDBString(.Location, "") & "'," & _
                 "sublocation='" & ConvertDBString(.SubLocation, "") & "'," & _
                 "notes='" & ConvertDBString(.Notes, "") & "'," & _
-                "reagent=" & .Reagent & "," & _
+                "reagent=" & .Reagent.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
                 "bookinout='" & ConvertDBString(.BookInOut, "") & "'," & _
                 "lastbookin=" & ConvertDBDate(.LastBookIn, "NULL", "yyyy/MM/dd", True) & "," & _
                 "lastbookout=" & ConvertDBDate(.LastBookOut, "NULL", "yyyy/MM/dd", True) & "," & _
