@@ -44,11 +44,19 @@ Public Class clsEncrypt
         Dim Buffer() As Byte, MStream As New MemoryStream()
         Dim Stream As New CryptoStream(MStream, CryptoTransform, CryptoStreamMode.Write)
 
-        Buffer = System.Text.Encoding.Default.GetBytes(Text)
-        Stream.Write(Buffer, 0, Buffer.Length)
-        Stream.FlushFinalBlock()
+        Try
+            Buffer = System.Text.Encoding.Default.GetBytes(Text)
+            Stream.Write(Buffer, 0, Buffer.Length)
+            Stream.FlushFinalBlock()
 
-        Return System.Text.Encoding.Default.GetString(MStream.ToArray())
+            Return System.Text.Encoding.Default.GetString(MStream.ToArray())
+        Finally
+            Try
+                Stream.Dispose()
+            Finally
+                CryptoTransform.Dispose()
+            End Try
+        End Try
 
     End Function
 
