@@ -57,6 +57,7 @@ Public Class clsLabel
             Math.Cos(X_rotate) - text_width * Math.Sin(X_rotate)) / 2))
         e.Graphics.RotateTransform(Me.RotationAngle)
         e.Graphics.DrawString(Me.Text, Me.Font, brush, 0, 0)
+        brush.Dispose()
         e.Graphics.ResetTransform()
         Size_object = New SizeF()
         Size_object = e.Graphics.MeasureString(Me.Text, Me.Font, 1000)
@@ -110,8 +111,10 @@ Public Class clsLabel
     End Sub
 
     Private Sub MovableLabel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+        If m_Moving Then
+            Me.Cursor = m_CurrentCursor
+        End If
         m_Moving = False
-        Me.Cursor = m_CurrentCursor
     End Sub
 
 End Class
