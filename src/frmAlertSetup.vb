@@ -160,16 +160,19 @@ Public Class frmAlertSetup
     ''' the alert is saved.
     ''' </summary>
     Private Sub txtDays_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDays.TextChanged
+        If txtDays.Text = "" Then Exit Sub
         txtMonths.Text = ""
         txtYears.Text = ""
     End Sub
 
     Private Sub txtMonths_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMonths.TextChanged
+        If txtMonths.Text = "" Then Exit Sub
         txtDays.Text = ""
         txtYears.Text = ""
     End Sub
 
     Private Sub txtYears_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtYears.TextChanged
+        If txtYears.Text = "" Then Exit Sub
         txtDays.Text = ""
         txtMonths.Text = ""
     End Sub
@@ -342,7 +345,7 @@ Public Class frmAlertSetup
     Private Sub cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemove.Click
         Dim aid As String
 
-        If grdAlerts.Rows.Count = -1 Then Exit Sub
+        If grdAlerts.Rows.Count <= 1 OrElse grdAlerts.Row < 1 Then Exit Sub
 
         ' The id column is hidden but still readable from the current row.
         aid = grdAlerts(grdAlerts.Row, "id").ToString
