@@ -24,15 +24,17 @@ Partial Public Class frmAppSettings
         RepName = GetReg("Settings", "ReportPrinter", "")
         LabName = GetReg("Settings", "LabelPrinter", "")
 
-        ' If assigning the stored name fails, the first installed printer is selected instead.
+        ' If the stored name matches no installed printer, the first installed printer is selected instead.
         Try
             cboReportPrinter.Text = RepName
+            If cboReportPrinter.SelectedIndex = -1 AndAlso cboReportPrinter.Items.Count > 0 Then cboReportPrinter.SelectedIndex = 0
         Catch ex As Exception
             cboReportPrinter.SelectedIndex = 0
         End Try
 
         Try
             cboLabelPrinter.Text = LabName
+            If cboLabelPrinter.SelectedIndex = -1 AndAlso cboLabelPrinter.Items.Count > 0 Then cboLabelPrinter.SelectedIndex = 0
         Catch ex As Exception
             cboLabelPrinter.SelectedIndex = 0
         End Try
@@ -178,7 +180,7 @@ Partial Public Class frmAppSettings
         changed = True
     End Sub
 
-    Private Sub chkDispose_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDispose.CheckedChanged
+    Private Sub chkDispose_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDispose.CheckedChanged, chkDropDown.CheckedChanged, chkTimeOut.CheckedChanged
         changed = True
     End Sub
 
