@@ -11,6 +11,7 @@ Public Class frmArchive
     ''' through CancelButton. Only AccessArchive sets it.
     ''' </summary>
     Private Running As Boolean = False
+    Private WriteFailed As Boolean = False
 #Region " Windows Form Designer generated code "
 
     Private Sub frmArchive_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -64,6 +65,7 @@ Public Class frmArchive
         cmdArchive.Enabled = False
         cmdCancel.Enabled = False
         Running = True
+        WriteFailed = False
         lblInfo.Text = "Copying history data...."
         lblInfo.Refresh()
         Dim aConn As New OleDbConnection
@@ -100,6 +102,7 @@ Public Class frmArchive
                                   SqlDateTime(drHis("datetime")) & "#,'" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');"
             WriteHistory(str, aConn)
+            If WriteFailed Then Exit For
         Next
         drHis = Nothing
         dtHis = Nothing
@@ -107,6 +110,16 @@ Public Class frmArchive
         aConn.Close()
         aConn.Dispose()
         aConn = Nothing
+        If WriteFailed Then
+            tmrClock.Enabled = False
+            picClock.Visible = False
+            dpkDate.Enabled = True
+            cmdArchive.Enabled = True
+            cmdCancel.Enabled = True
+            Running = False
+            lblInfo.Text = "Archive stopped. No history data was removed."
+            Exit Sub
+        End If
         lblInfo.Text = "Removing history data...."
         lblInfo.Refresh()
         ' The delete repeats the cutoff expression of the select above, so it targets the same
@@ -137,7 +150,7 @@ Public Class frmArchive
         MsSqlConnString = GetConnectionString(False, True)
         lblInfo.Text = "Copying history data...."
         For Each drHis In dtHis.Rows
-            DoSql("insert into history (pid, samplenumber, project, batchnumber, actiontype, sampleaction, technician, datetime, checksum) values (" & _
+            WriteFailed = Not DoSql("insert into history (pid, samplenumber, project, batchnumber, actiontype, sampleaction, technician, datetime, checksum) values (" & _
                                   drHis("ID") & ", '" & SqlTxt(Convert.ToString(drHis("SampleNumber"))) & "', '" & _
                                   SqlTxt(CStr(drHis("Project"))) & "', '" & _
                                   SqlTxt(CStr(drHis("BatchNumber"))) & "', '" & _
@@ -146,6 +159,7 @@ Public Class frmArchive
                                   SqlTxt(CStr(drHis("Technician"))) & "', '" & _
                                   SqlDateTime(drHis("Datetime")) & "', '" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');", False)
+            If WriteFailed Then Exit For
         Next
         drHis = Nothing
         dtHis = Nothing
@@ -153,6 +167,10 @@ Public Class frmArchive
 
         ' The connection string is switched back to the live database before the delete runs.
         MsSqlConnString = GetConnectionString(False, False)
+        If WriteFailed Then
+            lblInfo.Text = "Archive stopped. No history data was removed."
+            Exit Sub
+        End If
         DoSql("delete from history where datetime<'" & SqlDate(dpkDate.Value) & "';", False)
         lblInfo.Text = "Archive complete."
         MsgBox("Archive action complete.", MsgBoxStyle.OkCancel, "Archive complete")
@@ -171,7 +189,7 @@ Public Class frmArchive
         MySqlConnString = GetConnectionString(False, True)
         lblInfo.Text = "Copying history data...."
         For Each drHis In dtHis.Rows
-            DoSql("insert into history (pid, samplenumber, project, batchnumber, actiontype, sampleaction, technician, datetime, checksum) values (" & _
+            WriteFailed = Not DoSql("insert into history (pid, samplenumber, project, batchnumber, actiontype, sampleaction, technician, datetime, checksum) values (" & _
                                   drHis("ID") & ", '" & SqlTxt(Convert.ToString(drHis("SampleNumber"))) & "', '" & _
                                   SqlTxt(CStr(drHis("Project"))) & "', '" & _
                                   SqlTxt(CStr(drHis("BatchNumber"))) & "', '" & _
@@ -180,12 +198,17 @@ Public Class frmArchive
                                   SqlTxt(CStr(drHis("Technician"))) & "', '" & _
                                   SqlDateTime(drHis("Datetime")) & "', '" & _
                                   SqlTxt(Convert.ToString(drHis("CheckSum"))) & "');", False)
+            If WriteFailed Then Exit For
         Next
         drHis = Nothing
         dtHis = Nothing
         lblInfo.Text = "Removing history data...."
 
         MySqlConnString = GetConnectionString(False, False)
+        If WriteFailed Then
+            lblInfo.Text = "Archive stopped. No history data was removed."
+            Exit Sub
+        End If
         DoSql("delete from history where datetime<'" & SqlDate(dpkDate.Value) & "';", False)
         lblInfo.Text = "Archive complete."
         MsgBox("Archive action complete.", MsgBoxStyle.OkCancel, "Archive complete")
@@ -193,7 +216,7 @@ Public Class frmArchive
     End Sub
     ''' <summary>
     ''' Runs one statement on an open connection owned by the caller, which also closes it. An error
-    ''' is shown together with the statement text and not rethrown, so the calling loop carries on.
+    ''' is shown together with the statement text and not rethrown; it sets WriteFailed for the caller.
     ''' </summary>
     Private Sub WriteHistory(ByVal str As String, ByVal conn As OleDbConnection)
         Try
@@ -203,6 +226,7 @@ Public Class frmArchive
             com.ExecuteNonQuery()
             com = Nothing
         Catch ex As Exception
+            WriteFailed = True
             MsgBox(ex.ToString & vbCrLf & vbCrLf & str)
         End Try
     End Sub
