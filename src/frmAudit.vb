@@ -352,7 +352,7 @@ Public Class frmAudit
                                 DoSql("update auditdata set exception='OK' where id=" & r("id") & ";", False)
                             End If
                             If DbType = "ACCESS" Then
-                                DoSql("update auditdata set exception='OK' where id=" & r("id") & ";", False)
+                                DoSql("update auditdata set [exception]='OK' where id=" & r("id") & ";", False)
                             End If
 
                         End If
