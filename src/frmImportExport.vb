@@ -97,6 +97,7 @@ Public Class frmImportExport
                     End If
 
                 Catch ex As Exception
+                    colArray.Add("")
                 End Try
 
             Next
@@ -113,7 +114,7 @@ Public Class frmImportExport
 
                 ' Project is already in the fixed list above, so listing it again from the sheet
                 ' would name it twice.
-                If LCase(colArray.Item(i)) <> "project" Then
+                If LCase(colArray.Item(i)) <> "project" AndAlso colArray.Item(i) <> "" Then
                     sql = sql + colArray.Item(i) & ", "
                 End If
 
@@ -130,10 +131,11 @@ Public Class frmImportExport
             Dim bookin As Integer
             Dim BookinVal As String
             Dim row As Integer
-            ' Only rows 1 to ImportRecordCount are processed. This assumes the filled rows run
-            ' unbroken from row 1, because cmdFile_Click counts non-empty rows but does not note
-            ' where they sit.
-            For row = 1 To ImportRecordCount
+            ' Every grid row after the header is visited. Rows that cmdFile_Click did not count as
+            ' records (column 1 empty) are skipped.
+            For row = 1 To grd.Rows.Count - 1
+
+                If IsNothing(grd(row, 1)) Then Continue For
 
                 pbar.Value = row
                 pbar.Refresh()
@@ -211,7 +213,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=1 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!  (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!  (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -221,7 +223,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=2 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -231,7 +233,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=3 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -241,7 +243,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=4 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -251,7 +253,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=5 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -261,7 +263,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=6 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -271,7 +273,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=7 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -281,7 +283,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=8 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -291,7 +293,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=9 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -301,7 +303,7 @@ Public Class frmImportExport
                                         If AreThereRecords("select ddtext from dropdown where projectid=" & _
                                                            ProjectID & " AND ddindex=10 and ddtext='" & _
                                                            SqlTxt(grd(row, col).ToString) & "';") = 0 Then
-                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(1, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
+                                            AddErr("Invalid user field data!   (" & grd(row, col).ToString & ")  Column " & grd(0, col).ToString & "  Line " & row.ToString & "  Data not in drop down list")
                                         End If
                                     End If
                                 End If
@@ -539,9 +541,9 @@ Public Class frmImportExport
 
                 Next
 
-                ' ImportData sets the bar to each row number from 1 up to the count, so the
-                ' maximum needs at least that much room.
-                pbar.Maximum = ImportRecordCount + 1
+                ' ImportData sets the bar to the grid row number of each record, so the
+                ' maximum needs room for every grid row.
+                pbar.Maximum = grd.Rows.Count
 
                 gbData.Text = "Import Data (" & CStr(ImportRecordCount) & " record" & _
                                 IIf(ImportRecordCount = 1, ")", "s)")
@@ -577,6 +579,7 @@ Public Class frmImportExport
                         "All imported samples will be marked as Disposed." & vbNewLine & vbNewLine & _
                         "Are you sure this is what you want to do?"
                 If MsgBox(sa, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Import Location") = MsgBoxResult.No Then
+                    loc.Dispose()
                     Exit Sub
                 End If
             End If
@@ -742,6 +745,7 @@ Public Class frmImportExport
                 Dim dt2 As DataTable = GetDataTable("select sampletype from sampletypes order by sampletype;")
                 For Each dr2 As DataRow In dt2.Rows
 
+                    grd.Rows.Add()
                     grd(row, 0) = dr2("sampletype").ToString
                     row += 1
 
@@ -864,7 +868,7 @@ Public Class frmImportExport
             End If
 
             ' Leaves the grid empty after export, so the import tab shows no stale export data.
-            grd.Clear()
+            ResetForm()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "System Error")
