@@ -146,7 +146,14 @@ Public Class frmLabelDesigner
         Dim id As Integer
 
         pnlLabel.Visible = False
+        Dim oldControls(pnlLabel.Controls.Count - 1) As Control
+        pnlLabel.Controls.CopyTo(oldControls, 0)
         pnlLabel.Controls.Clear()
+        For Each oldCtl As Control In oldControls
+            Dim oldFont As Drawing.Font = If(TypeOf oldCtl Is clsLabel, oldCtl.Font, Nothing)
+            oldCtl.Dispose()
+            If oldFont IsNot Nothing Then oldFont.Dispose()
+        Next oldCtl
         If CurrentLabel = "" Then
         Else
             row = GetDataRow("select * from labels where labelname='" & SqlTxt(CurrentLabel) & "';", False)
@@ -306,15 +313,15 @@ Public Class frmLabelDesigner
 
     ''' <summary>
     ''' Builds the tag as the prefix plus "|" plus a day-and-time stamp down to milliseconds. The
-    ''' loop spins until the clock moves past LastTag, so back-to-back calls in one millisecond
-    ''' still differ.
+    ''' loop spins until the clock moves past LastTag and no stored element uses the tag, so
+    ''' back-to-back calls in one millisecond still differ.
     ''' </summary>
     Private Function NewElementTag(ByVal str As String) As String
         Dim tg As String
 
         Do
             tg = str & "|" & Format(Now, "dhmsfff")
-        Loop While tg = LastTag
+        Loop While tg = LastTag OrElse AreThereRecords("select id from labelelements where tag='" & tg & "';") > 0
         LastTag = tg
         NewElementTag = tg
     End Function
@@ -521,6 +528,7 @@ Public Class frmLabelDesigner
         frm.ElementTag = CurrentElement
         frm.LabelName = CurrentLabel
         frm.ShowDialog()
+        frm.Dispose()
         LoadLabel()
     End Sub
 
