@@ -73,6 +73,7 @@ Public Class frmLabelElement
         For Each oneFamily As FontFamily In FontFamily.Families
             Try
                 NewFont = New Font(oneFamily.Name, 12, FontStyle.Regular)
+                NewFont.Dispose()
                 cboFont.Items.Add(oneFamily.Name)
             Catch ex As Exception
 
