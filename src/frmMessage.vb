@@ -38,6 +38,8 @@ Public Class frmMessage
         Dim r As DataRow
         r = GetDataRow("select * from messages where id=" & MessageID & ";", False)
 
+        lblTo.Visible = True
+        cboTo.Visible = True
         cboTo.Text = r.Item("username").ToString
         cboTo.Enabled = False
 
@@ -134,6 +136,10 @@ Public Class frmMessage
             frm.ShowDialog()
             frm = Nothing
         Else
+            If cboTo.Text = "" Then
+                MsgBox("You must select a recipient!", , "Cannot send message!")
+                Exit Sub
+            End If
             If DbType = "ACCESS" Then
                 DoSql("insert into messages (username, sender, message, datetime, messageread) values ('" & SqlTxt(cboTo.Text) & "', '" & SqlTxt(CurrentUser) & "', '" & SqlTxt(txtMessage.Text) & "', '" & SqlDate(Now) & "', false);", False)
             End If
