@@ -74,6 +74,7 @@ Public Class frmMessages
         frm.MessageID = Message
         frm.MailType = Mail
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
 
         ' Reloads after the dialog closes, so changes made while reading show in the grids.
@@ -107,9 +108,9 @@ Public Class frmMessages
         grdSent.Cols("messageread").DataType = GetType(Boolean)
         grdSent.Cols("id").Visible = False
         grdSent.Cols("deleted").Visible = False
-        grdSent.Cols("username").Visible = False
+        grdSent.Cols("username").Caption = "To"
         grdSent.Cols("message").Caption = "Message"
-        grdSent.Cols("sender").Caption = "From"
+        grdSent.Cols("sender").Visible = False
         grdSent.Cols("datetime").Caption = "Date"
         grdSent.Cols("messageread").Caption = "Read"
         grdSent.AutoSizeCols()
