@@ -7,6 +7,7 @@ Public Class frmNewAudit
   Private Sub cmdSelectLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSelectLocation.Click
     Dim frm As New frmLocations
     frm.ShowDialog()
+    frm.Dispose()
     txtLocation.Text = MoveLocation
   End Sub
 
