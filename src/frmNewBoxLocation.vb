@@ -49,7 +49,12 @@ Public Class frmNewBoxLocation
                         ' previews as "1 - 20".
                         lblInfo.Text += CStr(CInt(txtX.Text) * CInt(txtY.Text))
                     Else
-                        lblInfo.Text += txtX.Text & ":" & Chr(CInt(txtY.Text) + 64)
+                        If CInt(txtY.Text) > 26 Or CInt(txtY.Text) < 1 Then
+                            MsgBox("Alpha dimension must be from 1 to 26.", MsgBoxStyle.Exclamation, "New Box")
+                            txtY.Text = ""
+                        Else
+                            lblInfo.Text += txtX.Text & ":" & Chr(CInt(txtY.Text) + 64)
+                        End If
                     End If
                 Else
                     If optYNumeric.Checked Then
