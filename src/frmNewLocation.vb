@@ -47,6 +47,7 @@ Public Class frmNewLocation
                     ' Ask to define the box structure
                     FormStructure = New frmNewBoxLocation
                     FormStructure.ShowDialog()
+                    FormStructure.Dispose()
                     ' A BoxXDim of 0 means no box layout was given, so the dialog stays open.
                     If BoxXDim = 0 Then
                         MsgBox("You must provide the location structure for the box!", vbExclamation, "Cannot add location!")
