@@ -34,7 +34,7 @@ Public Class frmPreview
 
             'get report data
             Select Case ReportName
-                Case Is = CStr(ReportName.StartsWith("Audit"))
+                Case Is = If(ReportName.StartsWith("Audit"), ReportName, "Audit")
                     MsgBox("No Audit Report")
                     Return False
 
