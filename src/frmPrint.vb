@@ -31,8 +31,9 @@ Public Class frmPrint
 			
 			Try
 				' Reselects the format last saved under Settings/LastLabel by the selection
-				' handler. The catch falls back to the first entry.
-				lstLabels.SelectedItem = GetSetting(Application.ProductName, "Settings", "LastLabel", "")
+				' handler. A name not in the list falls back to the first entry.
+				lstLabels.SelectedItem = GetReg("Settings", "LastLabel", "")
+				If lstLabels.SelectedIndex = -1 Then lstLabels.SelectedIndex = 0
 			Catch ex As Exception
 				lstLabels.SelectedIndex = 0
 			End Try
@@ -61,6 +62,7 @@ Public Class frmPrint
 		
 		' Saving the choice here means the next time the dialog opens, this format is selected
 		' again.
+		If lstLabels.SelectedItem Is Nothing Then Exit Sub
 		SaveReg("Settings", "LastLabel", lstLabels.SelectedItem)
 		
 		dr = GetDataRow("select * from labels where labelname='" & SQLTxt(lstLabels.SelectedItem) & "';", False)
