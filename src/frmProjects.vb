@@ -95,7 +95,7 @@ Public Class frmProjects
         If SaveProject() Then
             MsgBox("Project was successfully saved.", MsgBoxStyle.Information, "Save Project")
             cmdRetire.Enabled = True
-            cmdUsers.Enabled = True
+            cmdUsers.Enabled = Convert.ToBoolean(GetField("select canusers from users where username='" & SqlTxt(CurrentUser) & "';", "canusers", "bln", False))
             cmdUserFields.Enabled = True
             cmdColumns.Enabled = True
         End If
@@ -181,6 +181,9 @@ Public Class frmProjects
                 ' ADMIN is always given access to a new project; this table links users to the
                 ' project by title, not by ID.
                 DoSql("insert into projectusers (username, project) values ('ADMIN', '" & SqlTxt(txtProject.Text) & "');", False)
+                AddEdit = "Edit"
+                Project = txtProject.Text
+                txtProject.Enabled = False
             Else
                 'Update
                 sSql = "update projects set sponsorname='" & SqlTxt(txtSponsor.Text)
