@@ -27,7 +27,8 @@ Partial Public Class frmSample
             Cursor = Cursors.WaitCursor
             AddSample(False)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "System Error - cmdAdd_Click()")
+            Exit Sub
         Finally
             Cursor = Cursors.Default
         End Try
@@ -64,6 +65,7 @@ Partial Public Class frmSample
                     If txtExternal.Text.Length > 0 AndAlso oSample.ExternalRef <> txtExternal.Text Then
                         If AreThereRecords("select id from samples where externalref='" & modADO.SqlTxt(txtExternal.Text) & "';") > 0 Then
                             MsgBox("A sample with external reference '" & txtExternal.Text & "' already exists in the database.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Cannot save sample!")
+                            UpdateCancelled = True
                             Exit Sub
                         End If
                     End If
@@ -110,12 +112,13 @@ Partial Public Class frmSample
                     AddHistory(oSample.Number, "Edit", "Reagent changed from " & oSample.Reagent & " to " & txtReAgent.Text, "", "")
                     oSample.Reagent = r
                 End If
+                Dim sOldLocation As String = oSample.Location
                 If (MultiSample And lblLocation.Text.Length > 0) Or (Not MultiSample And lblLocation.Text <> oSample.Location) Then
                     AddHistory(oSample.Number, "Edit", "Sample moved to " & lblLocation.Text, "", "")
                     oSample.Location = lblLocation.Text.Trim
                 End If
                 ' The sub-location changes only when one sample is edited.
-                If Not MultiSample And cboSubLocation.Text <> oSample.SubLocation Then
+                If Not MultiSample And (cboSubLocation.Text <> oSample.SubLocation Or lblLocation.Text <> sOldLocation) Then
                     AddHistory(oSample.Number, "Edit", "Sample moved to " & lblLocation.Text & " / " & cboSubLocation.Text, "", "")
                     oSample.SubLocation = cboSubLocation.Text
                     ' The old slot must be cleared before the new one is claimed. In the reverse
@@ -157,7 +160,7 @@ Partial Public Class frmSample
                         ' slot 0.
                         Dim l As Integer = i - 15
                         Dim dtxt As TextBox = Me.Controls("txtUser" & sFieldNum)
-                        Dim v As Double = ConvertDBString(dtxt.Text.Trim, 0)
+                        Dim v As Double = If(IsNothing(dtxt), 0, ConvertDBString(dtxt.Text.Trim, 0))
                         If Not IsNothing(dtxt) AndAlso ((MultiSample And dtxt.Text.Length > 0) Or (Not MultiSample And v <> oSample.UserFieldNumeric(l))) Then
                             ' A stored value of 0 is treated as unset in the history text.
                             Dim sChange As String = IIf(oSample.UserFieldNumeric(l) = 0, " changed to ", " changed from " & oSample.UserFieldNumeric(l) & " to ")
