@@ -41,7 +41,7 @@ Partial Public Class frmSample
         ' Empty or non-numeric text is stored as 0, so the "NULL" default is never written. For
         ' example, "12.5" is stored as 12.5 and "abc" as 0.
         If txtMass.Text.Length > 0 AndAlso IsNumeric(txtMass.Text) Then
-            Mass = txtMass.Text
+            Mass = CDbl(txtMass.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Else
             Mass = "0"
         End If
@@ -182,7 +182,7 @@ Partial Public Class frmSample
 
             ' Print a label for this sample
             If MsgBox("Do you want to print a label for this sample?", MsgBoxStyle.YesNo, "Print label?") = vbYes Then
-                Dim SelLabel As New frmLabelSelect : SelLabel.ShowDialog()
+                Dim SelLabel As New frmLabelSelect : SelLabel.ShowDialog() : SelLabel.Dispose()
                 ' A label is printed only if a label name is set once the selection dialog closes.
                 If SelectLabelName <> "" Then
                     PrintLabel(SelectLabelName, SelectLabelPrinter, NewSamplenumber & ",", False)
