@@ -124,8 +124,8 @@ Partial Public Class frmSample
         ' Cancelling the input box returns an empty string and ends here.
         If InputText = "" Then Exit Sub
         Dim DupCount As Integer
-        ' The conversion is implicit, so the entry must be a whole number.
-        DupCount = InputText
+        ' An entry that is not a whole number ends here.
+        If Not Integer.TryParse(InputText, DupCount) Then Exit Sub
 
         ' A count of 0 creates nothing.
         If DupCount = 0 Then Exit Sub
@@ -235,6 +235,7 @@ Partial Public Class frmSample
             lblLocation.Text = MoveLocation
         End If
 
+        f.Dispose()
         f = Nothing
     End Sub
 
@@ -385,11 +386,10 @@ Partial Public Class frmSample
 
         If MsgBox("Are you sure you want to remove this document?", MsgBoxStyle.YesNo, "Remove sample link?") = MsgBoxResult.No Then Exit Sub
 
-        ' MySQL string literals treat a backslash as an escape character. Doubling it lets a
-        ' Windows path in the list match the stored link.
+        ' MySQL string literals treat a backslash as an escape character. SqlTxt doubles it, so a
+        ' Windows path in the list matches the stored link.
         If DbType = "MYSQL" Then
             tmp = lstSampleLinks.Text
-            tmp = Replace(tmp, "\", "\\")
             ' Links are keyed by the sample number text, not by the IDs in SampleID.
             DoSql("delete from samplelinks where samplenumber='" & SqlTxt(txtSampleNumber.Text) & "' and link='" & SqlTxt(tmp) & "';", False)
         Else
