@@ -84,6 +84,7 @@ Partial Public Class frmSample
         Dim f As New frmMassUnits
         ' ShowDialog blocks, so measurements are reloaded only after the unit dialog has closed.
         f.ShowDialog()
+        f.Dispose()
         GetMeasurements()
 
     End Sub
@@ -101,6 +102,7 @@ Partial Public Class frmSample
             ' frmHistory receives the sample number text, the same key used in the check above.
             f.SampleID = SampleNumber
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
