@@ -48,6 +48,7 @@ Public Class frmSampleTypes
             .InputCase = frmInput.eInputCase.Upper
             .MaxLength = 20
             .ShowDialog()
+            .Dispose()
         End With
         ' An empty entry means nothing was entered, so nothing is added.
         If FormInput = "" Then Exit Sub
