@@ -9,6 +9,7 @@ Public Class frmSelectSub
         If Loc = "" Then
             MsgBox("Unable to load sub locations!", , "No location specified!")
             Me.Close()
+            Exit Sub
 
         End If
         GetSubs()
