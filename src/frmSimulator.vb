@@ -105,10 +105,10 @@ Public Class frmSimulator
         Dim i As Integer
 
         For i = 0 To lstSamples.Items.Count - 1
-            l += CStr(lstSamples.Items(i).ToString)
+            l += vbLf & CStr(lstSamples.Items(i).ToString)
         Next
 
-        If InStr(l, SampleNumber) > 0 Then
+        If InStr(l, vbLf & SampleNumber & " - ") > 0 Then
             MsgBox("Sample already in list!", MsgBoxStyle.OkOnly, "Cannot add sample!")
             txtSample.SelectionStart = 0
             txtSample.SelectionLength = Len(txtSample.Text)
