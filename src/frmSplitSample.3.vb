@@ -211,11 +211,11 @@ Partial Public Class frmSplitSample
 
                     'Set location of (Sample Details tab) data labels
                     'Column 2 label
-                    lblLabelField.Left = intUserFieldsCol1LabelLeft                 'Column 1 label left pos
+                    lblLabelField.Left = intUserFieldsCol2LabelLeft                 'Column 2 label left pos
                     lblLabelField.Top = (intOrigUserFieldsTop) + ((intLastRowUsed - 11) * intUserFieldsOffset)
 
                     'Column 2 control
-                    lblLabelo.Left = intUserFieldsCol1DataLeft
+                    lblLabelo.Left = intUserFieldsCol2DataLeft
                     lblLabelo.Top = (intOrigUserFieldsTop) + ((intLastRowUsed - 11) * intUserFieldsOffset)
 
                     intCol1RowsUsed = 10
@@ -247,7 +247,7 @@ Partial Public Class frmSplitSample
         Me.cboUser05.Items.Clear()
         Me.cboUser06.Items.Clear()
         Me.cboUser07.Items.Clear()
-        Me.cboUser09.Items.Clear()
+        Me.cboUser08.Items.Clear()
         Me.cboUser09.Items.Clear()
         Me.cboUser10.Items.Clear()
 
