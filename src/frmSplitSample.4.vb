@@ -120,6 +120,7 @@ Partial Public Class frmSplitSample
 
         '§show the forms as a moddal dialog
         locationEdit.ShowDialog()
+        locationEdit.Dispose()
 
         ' An empty MoveLocation leaves cboLocation unchanged; any other value replaces it.
         If MoveLocation = "" Then
