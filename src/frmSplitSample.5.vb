@@ -5,8 +5,9 @@ Partial Public Class frmSplitSample
         ' This flag is raised only while the sample type dialog is open, and it is cleared once
         ' the dialog returns.
         SampleTypeQuick = True
-        Dim f As New frmSampleTypes
-        f.ShowDialog()
+        Using f As New frmSampleTypes
+            f.ShowDialog()
+        End Using
         ' The list is reloaded before selecting so that a type just added in the dialog is among
         ' the items. An empty NewSampleType leaves the current selection unchanged.
         GetSampleTypes()
