@@ -86,8 +86,8 @@ Partial Public Class frmUserFields
 
         ' All three checks above must pass before anything is written. From here each statement is
         ' sent on its own, so a failure partway leaves the earlier rows updated. Any exception in
-        ' these two loops is swallowed and skips the rest of that loop, yet the label and alert
-        ' updates and Close still run.
+        ' these two loops is reported and ends the save before the label and alert updates and
+        ' Close.
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim txt As String = ""
@@ -121,7 +121,8 @@ Partial Public Class frmUserFields
             Next
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cannot save changes!")
+            Exit Sub
         Finally
             Me.Cursor = Cursors.Default
         End Try
