@@ -2,6 +2,7 @@ Public Class frmWedgeScanner
 
     Public ActionType As String ' Bookin, Bookout, Move, Retire
     Private NewLocation As String = ""
+    Private ActionDone As Boolean = False
 
     Private Sub frmWedgeScanner_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         SetHeader(Me)
@@ -111,15 +112,18 @@ Public Class frmWedgeScanner
     Private Sub cmdRemove_Click(sender As Object, e As EventArgs) Handles cmdRemove.Click
         ' The lock is released before the row is removed, while its sample number can still be
         ' read.
+        If grdSamples.Row < 0 Then Exit Sub
         UnLockRecord(grdSamples(grdSamples.Row, 0))
         grdSamples.RemoveItem(grdSamples.Row)
     End Sub
 
     Private Sub cmdAction_Click(sender As Object, e As EventArgs) Handles cmdAction.Click
+        ActionDone = False
         If ActionType = "Bookin" Then BookIn()
         If ActionType = "Bookout" Then BookOut()
         If ActionType = "Move" Then MoveSample()
         If ActionType = "Retire" Then RetireSamples()
+        If Not ActionDone Then Exit Sub
         cmdAction.Enabled = False
         cmdRemove.Enabled = False
         cmdLocation.Enabled = False
@@ -131,6 +135,7 @@ Public Class frmWedgeScanner
         Dim BookinFail As Boolean = False
         ' Maximum is one above the row count, so Value = i never exceeds it. With 5 rows (header
         ' plus 4) Maximum is 6 and the last Value is 4.
+        ActionDone = True
         pbar.Maximum = grdSamples.Rows.Count + 1
         pbar.Value = 0
         pbar.Visible = True
@@ -173,6 +178,7 @@ Public Class frmWedgeScanner
         If grdSamples.Row < 0 Then Exit Sub
         Dim BookoutFail As Boolean = False
         Dim NeedsTransfer As Boolean = False
+        ActionDone = True
         pbar.Maximum = grdSamples.Rows.Count + 1
         pbar.Value = 0
         pbar.Visible = True
@@ -226,9 +232,9 @@ Public Class frmWedgeScanner
         Dim LocType As Long = GetField("select locationtype from locations where longlocation='" & SqlTxt(NewLocation) & "';", "locationtype", "lng", False)
         If DbType = "MSSQL" Or DbType = "MYSQL" Then
             ' Only location type 7 takes sub-locations. For it, the move is refused when there are
-            ' fewer free sub-locations than selected rows.
+            ' fewer free sub-locations than listed rows.
             If LocType = 7 Then
-                Dim selcount As Integer = grdSamples.Rows.Selected.Count
+                Dim selcount As Integer = grdSamples.Rows.Count - 1
                 Dim sublocs As Long = GetFreeSubLocations(NewLocation)
                 If sublocs < selcount Then
                     MsgBox("There are only " & sublocs & " spare sub locations in " & NewLocation & "!" & vbCrLf & vbCrLf & "There are not enough sub locations to move the selected samples!", , "Cannot move samples!")
@@ -236,6 +242,7 @@ Public Class frmWedgeScanner
                 End If
             End If
         End If
+        ActionDone = True
         pbar.Maximum = grdSamples.Rows.Count + 1
         pbar.Value = 0
         pbar.Visible = True
@@ -283,6 +290,7 @@ Public Class frmWedgeScanner
         Dim RetirementFail As Boolean = False
         Dim RetireCheckout As Boolean = False
         RetireCheckout = GetField("select retirein from settings;", "Retirein", "bln", False)
+        ActionDone = True
         pbar.Maximum = grdSamples.Rows.Count + 1
         pbar.Value = 0
         pbar.Visible = True
@@ -316,7 +324,7 @@ Public Class frmWedgeScanner
         End If
     End Sub
 
-    Private Sub cmdExit_Click(sender As Object, e As EventArgs) Handles cmdExit.Click
+    Private Sub cmdExit_Click(sender As Object, e As EventArgs) Handles cmdExit.Click, MyBase.FormClosed
         ' Releases the locks of every listed row on close, including any already released by an
         ' action.
         For Each r As C1.Win.C1FlexGrid.Row In grdSamples.Rows
