@@ -31,15 +31,18 @@ Module modAudit
                         Dim stat As String = ""
                         Dim r4 As DataRow
                         For Each r4 In c4.Rows
-                            If r4("Location") <> r("Location") Then
+                            If "" & r4("Location") <> "" & r("Location") Then
                                 stat = "Conflict in portable data"
-                            Else
-                                If GetField("select location from samples where samplenumber='" & SqlTxt(r("Samplenumber").ToString) & "';", "location", "str", False) <> r("location") Then
-                                    stat = "Not in expected location"
-                                Else
-                                    stat = "OK"
-                                End If
                             End If
+                        Next
+                        If stat = "" Then
+                            If GetField("select location from samples where samplenumber='" & SqlTxt(r("Samplenumber").ToString) & "';", "location", "str", False) <> r("location") Then
+                                stat = "Not in expected location"
+                            Else
+                                stat = "OK"
+                            End If
+                        End If
+                        For Each r4 In c4.Rows
                             UpdateAudit(r4("ID"), stat)
                         Next
                         r4 = Nothing
