@@ -11,20 +11,23 @@ Module modFTP
         r.Method = WebRequestMethods.Ftp.UploadFile
         r.Credentials = credential
 
-        Dim f As FileStream = New FileStream(source, FileMode.Open)
-        ' The upper bound is Length-1, so the array holds exactly Length bytes. A file larger than
-        ' Int32 range throws here.
-        Dim b(Convert.ToInt32((f.Length - 1))) As Byte
-        f.Read(b, 0, b.Length)
-        f.Close()
+        Using f As FileStream = New FileStream(source, FileMode.Open)
+            ' The upper bound is Length-1, so the array holds exactly Length bytes. A file larger than
+            ' Int32 range throws here.
+            Dim b(Convert.ToInt32((f.Length - 1))) As Byte
+            f.Read(b, 0, b.Length)
+            f.Close()
 
-        r.ContentLength = b.Length
-        Dim s As Stream = r.GetRequestStream()
-        s.Write(b, 0, b.Length)
-        s.Close()
+            r.ContentLength = b.Length
+            Using s As Stream = r.GetRequestStream()
+                s.Write(b, 0, b.Length)
+                s.Close()
+            End Using
 
-        Dim Response As FtpWebResponse = r.GetResponse()
-        MessageBox.Show(Response.StatusDescription, "File Uploaded")
-        Response.Close()
+            Using Response As FtpWebResponse = r.GetResponse()
+                MessageBox.Show(Response.StatusDescription, "File Uploaded")
+                Response.Close()
+            End Using
+        End Using
     End Sub
 End Module
