@@ -75,8 +75,9 @@ Module modFiles
     End Sub
 
     Function LoadTextFile(fn As String) As String
-        Dim stringL As New System.IO.StreamReader(fn)
-        Return (stringL.ReadToEnd)
+        Using stringL As New System.IO.StreamReader(fn)
+            Return (stringL.ReadToEnd)
+        End Using
     End Function
 
     ''' <summary>
