@@ -180,6 +180,7 @@ Module modPrintLabel
             ' above OQty.
             Counter = Counter + 1
         Next
+        FontBc.Dispose()
 
     End Sub
     ''' <summary>
@@ -282,6 +283,7 @@ Module modPrintLabel
         If Not (bc2x = 0 And bc2y = 0) Then DrawPicture(GrDr, bco, bc2x + k, bc2y + OffsetV)
         If Not (hrx = 0 And hry = 0) Then DrawLabelText(GrDr, LcID, FontBc, hrx + k, hry + OffsetV)
         If Not (bnx = 0 And bny = 0) Then DrawLabelText(GrDr, LnLc, FontBc, bnx + k, bny + OffsetV)
+        FontBc.Dispose()
     End Sub
     Private Sub GetLocationDetails(ByVal loc As String)
         LcID = loc
