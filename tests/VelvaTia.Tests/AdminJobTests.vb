@@ -102,6 +102,10 @@ Public Class AdminJobTests
         p.Show()
         p.txtProject.Text = "TRIAL 1"
         Run(p, "cmdSave_Click")
+        ' saved again from the same window, the project is updated, not added a second time
+        p.txtSponsor.Text = "Velva"
+        Run(p, "cmdSave_Click")
+        Assert.Equal("Velva", Field("select sponsorname from projects where projecttitle='TRIAL 1';", "sponsorname"))
         Dim id As Integer = CInt(Field("select id from projects where projecttitle='TRIAL 1';", "id"))
         Assert.Equal(20, Count("select id from userfields where projectid=" & id & ";"))
         Assert.Equal(1, Count("select id from projectusers where project='TRIAL 1' and username='ADMIN';"))
@@ -183,13 +187,7 @@ Public Class AdminJobTests
 
     <Fact>
     Public Sub ArchiveMovesHistoryToTheArchiveDatabase()
-        Dim archive As String = Path.ChangeExtension(db, ".archive.mdb")
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Archive.mdb"), archive)
-        Dim old As String = modReg.GetRegValue("ArchiveDBPath")
-        modReg.SaveRegValue("ArchiveDBPath", archive)
-        AddProject("P1")
-        modHistory.AddHistory("S" & Format(NewSample("P1"), "00000000"), "Book out", "Sample booked OUT")
-        modADO.DoSql("update history set [datetime]=#2020/01/01# ;", True)
+        Dim old As String = modReg.GetRegValue("ArchiveDBPath"), archive As String = NewArchiveAndOldHistory()
         Dim a As New frmArchive
         a.Show()
         Try
@@ -201,6 +199,37 @@ Public Class AdminJobTests
             File.Delete(archive)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ArchiveKeepsTheHistoryWhenTheArchiveRefusesARow()
+        Dim old As String = modReg.GetRegValue("ArchiveDBPath"), archive As String = NewArchiveAndOldHistory()
+        ' the archive already holds a row under this history id, so copying it fails
+        Dim live As String = modADO.AccessConnString, id As String = Field("select id from history;", "id")
+        modADO.AccessConnString = modADO.GetConnectionString(False, True)
+        modADO.DoSql("insert into history (id) values (" & id & ");", True)
+        modADO.AccessConnString = live
+        Dim a As New frmArchive
+        a.Show()
+        Try
+            Run(a, "cmdArchive_Click")
+            Assert.Equal(1, Count("select id from history;"))
+            a.Close()
+        Finally
+            modReg.SaveRegValue("ArchiveDBPath", old)
+            File.Delete(archive)
+        End Try
+    End Sub
+
+    ''' <summary>Sets a new copy of the archive template as the archive (returned), and dates one history row 2020.</summary>
+    Private Function NewArchiveAndOldHistory() As String
+        Dim archive As String = Path.ChangeExtension(db, ".archive.mdb")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Archive.mdb"), archive)
+        modReg.SaveRegValue("ArchiveDBPath", archive)
+        AddProject("P1")
+        modHistory.AddHistory("S" & Format(NewSample("P1"), "00000000"), "Book out", "Sample booked OUT")
+        modADO.DoSql("update history set [datetime]=#2020/01/01# ;", True)
+        Return archive
+    End Function
 
     <Fact>
     Public Sub AlertCheckFiresADateAndAPeriodAlert()

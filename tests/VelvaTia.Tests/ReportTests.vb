@@ -157,6 +157,22 @@ Public Class ReportTests
         ' the demo settings add new samples booked in, and say so in their history
         Assert.All(dt.Rows.Cast(Of DataRow), Sub(d) Assert.Equal("IN", d("bookinout").ToString))
         Assert.Equal(2, modADO.AreThereRecords("select id from history where actiontype='Book in';"))
+
+        ' a blank line between two records is passed over, and the record after it imported
+        p3.GetRow(1).GetCell(colOf("External reference")).SetCellValue("EXT-4")
+        p3.RemoveRow(p3.GetRow(2))
+        Dim last = p3.CreateRow(3)
+        last.CreateCell(colOf("Sample type")).SetCellValue("BLOOD")
+        last.CreateCell(colOf("External reference")).SetCellValue("EXT-5")
+        SaveWorkbook(wb, sheet)
+        frm = New frmImportExport
+        frm.Show()
+        frm.TabControl1.SelectedIndex = 1
+        Run(frm, "cmdFile_Click")
+        frm.txtLocation.Text = "Dalritro"
+        Run(frm, "cmdImport_Click")
+        frm.Close()
+        Assert.Equal({"EXT-1", "EXT-2", "EXT-4", "EXT-5"}, modADO.GetDataTable("select externalref from samples order by samplenumber;").Rows.Cast(Of DataRow).Select(Function(d) d("externalref").ToString).ToArray)
     End Sub
 
     ' --- helpers ---
