@@ -105,7 +105,7 @@ Public Class frmSimulator
         Dim i As Integer
 
         For i = 0 To lstSamples.Items.Count - 1
-            l += vbLf & CStr(lstSamples.Items(i).ToString)
+            l += vbLf & lstSamples.Items(i).ToString
         Next
 
         If InStr(l, vbLf & SampleNumber & " - ") > 0 Then
