@@ -233,11 +233,11 @@ Partial Public Class Form1
 
     Private Sub PrintSamples(ByVal alngSampleID() As Long)
         If IsNothing(alngSampleID) Then Exit Sub
-        Dim frmPrint As New frmLabelSelect
-        frmPrint.ShowDialog()
+        Dim SelLabel As New frmLabelSelect
+        SelLabel.ShowDialog()
         If SelectLabelName = "" Then Exit Sub
         Dim intQty As Integer
-        If Not frmPrint.LabelQty = "" Then intQty = frmPrint.LabelQty
+        If Not SelLabel.LabelQty = "" Then intQty = SelLabel.LabelQty
         Dim strLabel As String = ""
         Dim i As Integer
         For i = 0 To alngSampleID.Length - 1
