@@ -289,7 +289,11 @@ Partial Public Class Form1
             tlpBox.Visible = True
 
         Catch ex As Exception
-
+            ' No cells of another box are left showing, and the box is shown again empty.
+            tlpBox.Controls.Clear()
+            tlpBox.ResumeLayout()
+            tlpBox.Visible = True
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cannot show the box!")
         End Try
     End Sub
 

@@ -138,6 +138,10 @@ Partial Public Class Form1
             ' unlock loop below must build the same key or the lock row is left behind.
             objLock = New clsLocks("S" & Format(alngSampleID(lngRecordID), "00000000"))
             If objLock.Locked = True Then
+                ' The samples locked before this one are released again.
+                For i As Integer = 0 To lngRecordID - 1
+                    objLock.UnLockRecord("S" & Format(alngSampleID(i), "00000000"))
+                Next
                 objLock = Nothing
                 Exit Sub
             End If

@@ -19,6 +19,8 @@ Partial Public Class Form1
                 dt = GetDataTable("select * from projectusers where username='" & SqlTxt(CurrentUser) & "' AND project='" & SqlTxt(p) & "'")
             End If
 
+            ' No rows for the chosen project: only samples whose project is empty, as above.
+            If dt.Rows.Count = 0 Then Return "project=''"
             strOut = "(project="
             For Each dr As DataRow In dt.Rows
                 strOut = strOut & "'" & SqlTxt(dr("project").ToString) & "' or project="

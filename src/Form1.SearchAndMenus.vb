@@ -85,8 +85,10 @@ Partial Public Class Form1
         If InStr(LCase(txtSql.Text), "insert") <> 0 Then blnGood = False
         If InStr(LCase(txtSql.Text), "create") <> 0 Then blnGood = False
         If InStr(LCase(txtSql.Text), "drop") <> 0 Then blnGood = False
+        ' A semicolon would end the search and start another statement.
+        If InStr(txtSql.Text, ";") <> 0 Then blnGood = False
         If Not blnGood Then
-            MsgBox("You cannot run queries that contain:" & vbCrLf & "Delete, Update, Insert, Create or Drop", MsgBoxStyle.OkOnly, "Cannot run sql command!")
+            MsgBox("You cannot run queries that contain:" & vbCrLf & "Delete, Update, Insert, Create, Drop or a semicolon", MsgBoxStyle.OkOnly, "Cannot run sql command!")
             Exit Sub
         End If
         grdSamples.Visible = False

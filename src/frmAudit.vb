@@ -56,6 +56,11 @@ Public Class frmAudit
         Dim auditid As Long = GetField("select id from audits where description='" & SqlTxt(lstAudits.Text) & "';", "id", "lng", False)
         Dim row As DataRow = GetDataRow("select * from audits where id=" & auditid & ";", False)
         Dim locksamples As Boolean = row.Item("locksamples")
+        ' A closed audit has had its history written and its locks released already.
+        If row.Item("status").ToString = "Closed" Then
+            MsgBox("This audit is already closed.", MsgBoxStyle.OkOnly, "Cannot close audit!")
+            Exit Sub
+        End If
         Dim t As DataTable
         Dim nextrow As DataRow
         Dim aa As String = row.Item("description")

@@ -36,6 +36,8 @@ Public Class frmCompany
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         SaveDetails()
+        ' An empty name was refused in SaveDetails, so the form stays open with the details.
+        If txtCompany.Text = "" Then Exit Sub
         ' Cleared so the Closing handler does not ask about changes just saved.
         Changed = False
         Me.Close()

@@ -74,14 +74,15 @@ Public Class frmLocations
             FullLocation = Node.Text & " / " & FullLocation
             Node = Node.Parent
         Loop
-        ' Drops the trailing " / ", so "Site / Room / " becomes "Site / Room". A node must be
-        ' selected, or the length goes negative.
+        ' Drops the trailing " / ", so "Site / Room / " becomes "Site / Room". cmdOK_Click makes
+        ' sure a node is selected, or the length would go negative.
         FullLocation = Strings.Left(FullLocation, Len(FullLocation) - 3)
         Return FullLocation
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim FullLocation As String
+        If treLocations.SelectedNode Is Nothing Then Exit Sub
         FullLocation = GetSelectedFullLocation()
         ' A non-empty SearchLocation on entry means search mode; otherwise the result goes to the
         ' shared MoveLocation.

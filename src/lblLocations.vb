@@ -159,6 +159,8 @@ Partial Public Class lblLocations
         chkAll.Enabled = False
         lstAudits.Enabled = False
         tmrFiles.Enabled = True
+        ' Status polling would enable Compile again mid-compile, so it waits until the end.
+        tmrMobileStatus.Enabled = False
 
         dt = Nothing
         r = Nothing
@@ -168,7 +170,9 @@ Partial Public Class lblLocations
         str = ""
 
         'samples
-        If chkSubs.Checked = True Then
+        If chkAll.Checked = True Then
+            dt = GetDataTable("select * from samples order by location, samplenumber;")
+        ElseIf chkSubs.Checked = True Then
             ' The " /%" pattern picks up child locations only. For "Freezer 1" it matches "Freezer
             ' 1 / Shelf A" but not "Freezer 10".
             dt = GetDataTable("select * from samples where location='" & SqlTxt(cboLocations.Text) & "' OR location like '" & CleanLike(cboLocations.Text) & " /%' order by location, samplenumber;")
@@ -185,8 +189,8 @@ Partial Public Class lblLocations
             ' empty field holds its place and every record keeps the same layout.
             If DbType = "MSSQL" Or DbType = "MYSQL" Then
                 AddField(r.Item("id").ToString)
-                ' Values passed without ToString are converted to String implicitly. A DBNull in
-                ' these columns throws InvalidCastException.
+                ' Values passed without ToString are converted by AddField, which writes a DBNull
+                ' as an empty field.
                 AddField(r.Item("samplenumber"))
                 AddField(r.Item("location"))
                 AddField(r.Item("sublocation").ToString)
@@ -490,6 +494,7 @@ Partial Public Class lblLocations
         If chkAll.Checked = False Then chkSubs.Enabled = True
         lstAudits.Enabled = True
         tmrFiles.Enabled = False
+        tmrMobileStatus.Enabled = True
 
         ' A final size refresh, since tmrFiles stops on the line above.
         GetFilesSize()
@@ -502,7 +507,7 @@ Partial Public Class lblLocations
     ''' Appends one field and its ETB terminator to str. An empty value still writes the terminator,
     ''' so field positions never shift.
     ''' </summary>
-    Private Sub AddField(ByVal s As String)
+    Private Sub AddField(ByVal s As Object)
         If IsDBNull(s) = False Then str &= s
         str &= etb
     End Sub

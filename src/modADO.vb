@@ -1105,7 +1105,8 @@ Module modADO
 
     ''' <summary>
     ''' Both server strings point at dalritroarchive, so CreateTable and CreateField, which read the
-    ''' string for the active DbType, work in the archive; both are put back before returning True.
+    ''' string for the active DbType, work in the archive; both are put back before returning whether
+    ''' every table and field was made.
     ''' The archive database itself must already exist, because the connection string names it as
     ''' the catalog.
     ''' </summary>
@@ -1114,20 +1115,20 @@ Module modADO
             MsSqlConnString = GetConnectionString(False, True)
             MySqlConnString = GetConnectionString(False, True)
 
-            CreateTable("history")
-            CreateField("history", "pid", "int")
-            CreateField("history", "samplenumber", "varchar(10)")
-            CreateField("history", "project", "varchar(255)")
-            CreateField("history", "batchnumber", "varchar(50)")
-            CreateField("history", "actiontype", "varchar(25)")
-            CreateField("history", "sampleaction", "varchar(MAX)")
-            CreateField("history", "technician", "varchar(20)")
-            CreateField("history", "datetime", "datetime")
-            CreateField("history", "checksum", "varchar(12)")
+            Dim blnBuilt As Boolean = CreateTable("history")
+            blnBuilt = CreateField("history", "pid", "int") And blnBuilt
+            blnBuilt = CreateField("history", "samplenumber", "varchar(10)") And blnBuilt
+            blnBuilt = CreateField("history", "project", "varchar(255)") And blnBuilt
+            blnBuilt = CreateField("history", "batchnumber", "varchar(50)") And blnBuilt
+            blnBuilt = CreateField("history", "actiontype", "varchar(25)") And blnBuilt
+            blnBuilt = CreateField("history", "sampleaction", "varchar(MAX)") And blnBuilt
+            blnBuilt = CreateField("history", "technician", "varchar(20)") And blnBuilt
+            blnBuilt = CreateField("history", "datetime", "datetime") And blnBuilt
+            blnBuilt = CreateField("history", "checksum", "varchar(12)") And blnBuilt
 
             MsSqlConnString = GetConnectionString()
             MySqlConnString = GetConnectionString()
-            Return True
+            Return blnBuilt
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "System Error - BuildDalritroArchiveDatabase()")
             Return False
@@ -1746,8 +1747,8 @@ Module modADO
 
     ''' <summary>
     ''' exp selects the conversion: "str", "bln", "int", "dbl", "lng" or "dte". The result always
-    ''' comes back as a String, for example "True" or "42". No row gives "", and an unrecognised exp
-    ''' or an unmatched bln value gives Nothing. Errors are always shown here; bNoErrorMsg only
+    ''' comes back as a String, for example "True" or "42". No row gives "", and an unrecognised exp,
+    ''' an unmatched bln value or an empty date gives Nothing. Errors are always shown here; bNoErrorMsg only
     ''' reaches GetDataRow.
     ''' </summary>
     Public Function GetField(sql As String, fld As String, exp As String, Optional bNoErrorMsg As Boolean = False) As String
@@ -1787,6 +1788,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
+                    If IsDBNull(dRow(fld)) Then Return Nothing
                     Return dRow(fld)
                 End If
             Catch ex As Exception
@@ -1828,6 +1830,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
+                    If IsDBNull(dRow(fld)) Then Return Nothing
                     Return dRow(fld)
                 End If
             Catch ex As Exception
@@ -1870,6 +1873,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
+                    If IsDBNull(dRow(fld)) Then Return Nothing
                     Return dRow(fld)
                 End If
             Catch ex As Exception

@@ -207,7 +207,7 @@ Module modPrinting
 
                                 If TestPrint Then bc.DataToEncode = "0123456789" Else bc.DataToEncode = ElementText
 
-                                If eledr("rotation") = 90 Then bc.RotationAngle = CType(1, Barcode.RotationAngles)
+                                If eledr("rotation") = 90 Then bc.RotationAngle = CType(1, Barcode.RotationAngles) Else bc.RotationAngle = CType(0, Barcode.RotationAngles)
 
                                 Dim mBarcode As Image = bc.Picture
                                 DrawPicture(g, mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
@@ -222,7 +222,7 @@ Module modPrinting
 
                                 If TestPrint Then Matrix.DataToEncode = "0123456789" Else Matrix.DataToEncode = ElementText
 
-                                If eledr("rotation") = 90 Then Matrix.RotationAngle = CType(1, DataMatrixBarcode.DataMatrixBarcode.RotationAngles)
+                                If eledr("rotation") = 90 Then Matrix.RotationAngle = CType(1, DataMatrixBarcode.DataMatrixBarcode.RotationAngles) Else Matrix.RotationAngle = CType(0, DataMatrixBarcode.DataMatrixBarcode.RotationAngles)
 
                                 Dim mBarcode As Image = Matrix.Picture
                                 DrawPicture(g, mBarcode, CInt(((eledr("x") + OffsetH) + LeftMargin) * Scale), CInt(((eledr("y") + OffsetV)) * Scale))
@@ -290,6 +290,9 @@ Module modPrinting
 
 
         Catch ex As Exception
+            ' A page that fails ends the run, so PrintSampleLabel's loop stops, and says why.
+            Counter = NumSamples
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Cannot print label!")
         Finally
 
             ' This is cleared after every page. PrintSampleLabel sets it again before each Print.

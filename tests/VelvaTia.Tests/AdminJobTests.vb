@@ -91,9 +91,13 @@ Public Class AdminJobTests
         Assert.False(Flag("select newsamplein from settings;", "newsamplein"))
         Dim c As New frmCompany
         c.Show()
+        c.txtTown.Text = "Leeds"
+        Run(c, "cmdSave_Click") ' no name: refused, and the details stay on the form
+        Assert.True(c.Visible)
         c.txtCompany.Text = "Velva Labs"
         Run(c, "cmdSave_Click")
         Assert.Equal("Velva Labs", Field("select company from company;", "company"))
+        Assert.Equal("Leeds", Field("select town from company;", "town"))
     End Sub
 
     <Fact>

@@ -115,6 +115,24 @@ Public Class LabelTests
     End Sub
 
     <Fact>
+    Public Sub BarcodeRotationIsPerElementAndAFailedPageEndsTheRun()
+        MakeLabel("Tube")
+        AddElement("Tube", "Code128", 8, 100, 8, 0, "B|2", "", "", "samplenumber")
+        modADO.DoSql("update labelelements set rotation=90 where tag='B|1';", True)
+        Dim sn As String = "S" & Format(NewSample("Demo", "IN"), "00000000")
+        Dim m As Type = GetType(VelvaTia.frmLabelDesigner).Assembly.GetType("VelvaTia.modPrinting")
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        PrintedCodes("Tube", sn & ",", False)
+        Dim bc As IDAutomation.Windows.Forms.LinearBarCode.Barcode = m.GetField("bc", flags).GetValue(Nothing)
+        Assert.Equal(IDAutomation.Windows.Forms.LinearBarCode.Barcode.RotationAngles._0, bc.RotationAngle)
+        ' an element that cannot be drawn ends the run (PrintSampleLabel loops while Counter < NumSamples)
+        modADO.DoSql("update labelelements set pointsize=null where tag='L|1';", True)
+        PrintedCodes("Tube", sn & ",", False)
+        Assert.Equal(1, m.GetField("Counter", flags).GetValue(Nothing))
+        Assert.Contains("Cannot print label!", Messages)
+    End Sub
+
+    <Fact>
     Public Sub TestPrintEncodesTheTestNumberAndWritesNoHistory()
         MakeLabel("Tube")
         Dim before As Integer = modADO.AreThereRecords("select id from history;")

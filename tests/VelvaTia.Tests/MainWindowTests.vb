@@ -61,6 +61,8 @@ Public Class MainWindowTests
         Dim freezer As TreeNode = AddLocation("FREEZER A", 3)
         SelectNode(freezer)
         OnDialog(Of frmLocations)(Sub(d)
+                                      d.treLocations.SelectedNode = Nothing
+                                      d.cmdOK.PerformClick() ' nothing chosen: the dialog stays
                                       d.treLocations.SelectedNode = FindNode(d.treLocations.Nodes, "ROOM 1")
                                       d.cmdOK.PerformClick()
                                   End Sub)
@@ -94,6 +96,12 @@ Public Class MainWindowTests
         Application.DoEvents()
         Assert.Equal(CInt(modADO.GetField("select id from projects where projecttitle='P2';", "id", "int", True)), f.CurrentProjectID)
         Assert.Equal("Samples in current view: 1", f.lblSampleCount.Text)
+        ' taken off P2 while it is chosen: no sample of it is shown, and no error
+        modADO.DoSql("delete from projectusers where project='P2';", True)
+        Dim shown As Integer = Messages.Count
+        SelectNode(f.treLocations.Nodes(0))
+        Assert.Equal("Samples in current view: 0", f.lblSampleCount.Text)
+        Assert.Equal(shown, Messages.Count)
     End Sub
 
     <Fact>

@@ -118,6 +118,14 @@ Public Class MySqlTests
         Assert.True(modADO.InitDataConnection(False))
         Assert.True(modADO.DoDatabaseUpdates())
         Assert.Empty(captions)
+        ' with the archive catalog gone a build reports failure
+        MySqlFixture.Admin("DROP DATABASE dalritroarchive;")
+        Try
+            Assert.False(modADO.BuildDatabases())
+        Finally
+            MySqlFixture.Admin("CREATE DATABASE dalritroarchive;")
+            modADO.BuildDatabases()
+        End Try
     End Sub
 
     <Fact>

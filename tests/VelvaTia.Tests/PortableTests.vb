@@ -51,6 +51,16 @@ Public Class PortableTests
         Assert.Equal(s1, recs(0).Split(etb(0))(1))
         Assert.Equal(s2, recs(1).Split(etb(0))(1))
         Assert.DoesNotContain(other & etb, File.ReadAllText(Path.Combine(device, "samples.dnl")))
+
+        ' all locations, with a sample that has no measurement
+        modADO.DoSql("update samples set measurement=null where samplenumber='" & other & "';", True)
+        f = New lblLocations
+        f.Show()
+        f.chkAll.Checked = True
+        Run(f, "cmdCompile_Click")
+        Run(f, "cmdSend_Click")
+        f.Close()
+        Assert.Contains(other & etb, File.ReadAllText(Path.Combine(device, "samples.dnl")))
     End Sub
 
     <Fact>
@@ -107,6 +117,7 @@ Public Class PortableTests
         a.Show()
         a.lstAudits.SelectedItem = "PT audit"
         Run(a, "cmdVerify_Click")
+        Run(a, "cmdClose_Click")
         Run(a, "cmdClose_Click")
         a.Close()
 

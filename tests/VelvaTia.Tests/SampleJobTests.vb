@@ -282,6 +282,12 @@ Public Class SampleJobTests
         modLocks.LockRecord("S" & Format(id, "00000000"), "Sample")
         Run(f, "BookOut", New Long() {id})
         Assert.Equal("IN", Field("select bookinout from samples where id=" & id & ";", "bookinout"))
+        ' an edit of several samples that meets a locked one keeps no lock of its own
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        Dim other As New clsLocks
+        other.LockRecord("S" & Format(b, "00000000"), "Sample", "")
+        Run(f, "EditSample", New Long() {a, b})
+        Assert.Equal(0, Count("select id from locks where lockinfo='S" & Format(a, "00000000") & "';"))
     End Sub
 
     <Fact>
@@ -341,6 +347,9 @@ Public Class SampleJobTests
         f.txtSql.Text = "batchnumber='B1'"
         Run(f, "cmdFilter_Click")
         Assert.Equal(New Long() {a}, GridIDs())
+        f.txtSql.Text = "notes='frozen'; select 1"
+        Run(f, "cmdFilter_Click")
+        Assert.Contains("Cannot run sql command!", Messages)
         OnDialog(Of frmSearches)(Sub(d)
                                      d.lstSearches.SelectedItem = "select * from samples where notes='frozen'"
                                      d.cmdOK.PerformClick()
