@@ -155,6 +155,8 @@ Namespace Global.C1.Win.C1FlexGrid
                 Dim dt As DataTable = Nothing
                 Dim dv As DataView = TryCast(value, DataView)
                 If dv IsNot Nothing Then dt = dv.ToTable Else dt = TryCast(value, DataTable)
+                ' A bound table shows its rows as its DefaultView does: deleted rows are left out.
+                If dv Is Nothing AndAlso dt IsNot Nothing Then dt = dt.DefaultView.ToTable
                 mSortCol = -1
                 If dt Is Nothing Then
                     mRows.Count = mRows.Fixed

@@ -334,8 +334,9 @@ Public Class SampleJobTests
 
     <Fact>
     Public Sub SearchByFieldsBySqlAndBySavedSearch()
-        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1")
+        Dim a As Long = NewSample("P1"), b As Long = NewSample("P1"), other As Long = NewSample("P9")
         modADO.DoSql("update samples set batchnumber='B9', notes='frozen' where id=" & b & ";", True)
+        modADO.DoSql("update samples set notes='frozen' where id=" & other & ";", True) ' a project ADMIN is not in
         Run(f, "rbcmdSearch_Click")
         f.txtBatch.Text = "B9"
         Run(f, "cmdFilter_Click")
