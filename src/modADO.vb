@@ -1747,9 +1747,9 @@ Module modADO
 
     ''' <summary>
     ''' exp selects the conversion: "str", "bln", "int", "dbl", "lng" or "dte". The result always
-    ''' comes back as a String, for example "True" or "42". No row gives "", and an unrecognised exp,
-    ''' an unmatched bln value or an empty date gives Nothing. Errors are always shown here; bNoErrorMsg only
-    ''' reaches GetDataRow.
+    ''' comes back as a String, for example "True" or "42". No row gives "", and an unrecognised exp
+    ''' or an unmatched bln value gives Nothing. An empty date gives the earliest date, as an empty
+    ''' number gives 0. Errors are always shown here; bNoErrorMsg only reaches GetDataRow.
     ''' </summary>
     Public Function GetField(sql As String, fld As String, exp As String, Optional bNoErrorMsg As Boolean = False) As String
         ' sql is lowercased here and again in GetDataRow, literals included; fld is lowercased
@@ -1788,7 +1788,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
-                    If IsDBNull(dRow(fld)) Then Return Nothing
+                    If IsDBNull(dRow(fld)) Then Return Date.MinValue
                     Return dRow(fld)
                 End If
             Catch ex As Exception
@@ -1830,7 +1830,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
-                    If IsDBNull(dRow(fld)) Then Return Nothing
+                    If IsDBNull(dRow(fld)) Then Return Date.MinValue
                     Return dRow(fld)
                 End If
             Catch ex As Exception
@@ -1873,7 +1873,7 @@ Module modADO
                     Return CLng(dRow(fld))
                 End If
                 If exp = "dte" Then
-                    If IsDBNull(dRow(fld)) Then Return Nothing
+                    If IsDBNull(dRow(fld)) Then Return Date.MinValue
                     Return dRow(fld)
                 End If
             Catch ex As Exception

@@ -260,6 +260,7 @@ Public Class AdminJobTests
     <Fact>
     Public Sub LogonRefusesAWrongPasswordAndForcesAChange()
         modADO.DoSql("insert into users (username, userpassword, forcechange, deleted) values ('JSMITH', '" & modEncrypt.DownCode(modEncrypt.Encode("first1", 456, False)) & "', 1, 0);", True)
+        modADO.DoSql("insert into users (username, userpassword, forcechange, deleted) values ('KJONES', '" & modEncrypt.DownCode(modEncrypt.Encode("first1", 456, False)) & "', 0, 0);", True)
         Dim l As New frmLogon
         l.Show()
         l.cboUsers.SelectedItem = "JSMITH"
@@ -279,6 +280,14 @@ Public Class AdminJobTests
         l.txtPassword.Text = "second2"
         Run(l, "cmdOK_Click")
         Assert.Equal("JSMITH", modMain.CurrentUser)
+        ' with advanced security, no date of the last change asks for a change, with no error box
+        modADO.DoSql("update settings set advancedsecurity=1;", True)
+        l.cboUsers.SelectedItem = "KJONES"
+        l.txtPassword.Text = "first1"
+        Dim shown As Integer = Messages.Count
+        OnDialog(Of frmChangePassword)(Sub(d) d.Close())
+        Run(l, "cmdOK_Click")
+        Assert.Equal({"Password change required!"}, Messages.Skip(shown).ToArray())
     End Sub
 
     <Fact>
