@@ -35,15 +35,14 @@ Public Class frmCompany
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
-        SaveDetails()
-        ' An empty name was refused in SaveDetails, so the form stays open with the details.
-        If txtCompany.Text = "" Then Exit Sub
+        ' A refused save keeps the form open with the details.
+        If Not SaveDetails() Then Exit Sub
         ' Cleared so the Closing handler does not ask about changes just saved.
         Changed = False
         Me.Close()
     End Sub
 
-    Private Sub SaveDetails()
+    Private Function SaveDetails() As Boolean
 
         Dim objCntrl As Control
 
@@ -60,7 +59,7 @@ Public Class frmCompany
         ' Checked after trimming, so a name of only spaces counts as empty.
         If txtCompany.Text = "" Then
             MsgBox("You must supply your company name!", MsgBoxStyle.OkOnly, "Canot save company details!")
-            Exit Sub
+            Return False
         End If
 
         ' The old row is deleted before the insert so the table keeps a single row. Access needs
@@ -82,7 +81,8 @@ Public Class frmCompany
             SqlTxt(txtCounty.Text) & "', '" & _
             SqlTxt(txtPostCode.Text) & "', '" & _
             SqlTxt(txtTel.Text) & "');", False)
-    End Sub
+        Return True
+    End Function
 
     Private Sub frmCompany_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Changed = True Then
