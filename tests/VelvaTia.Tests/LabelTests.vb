@@ -32,11 +32,13 @@ Public Class LabelTests
         el.Insert()
     End Sub
 
+    ' modPrinting's private state and page handler.
+    Private Shared ReadOnly m As Type = GetType(VelvaTia.frmLabelDesigner).Assembly.GetType("VelvaTia.modPrinting")
+    Private Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+
     ' Runs modPrinting's own page handler on g with the state PrintLabel sets, because Mono's
     ' PrintDocument needs an installed printer.
     Private Shared Sub DrawLabelPage(label As String, numbers As String, testPrint As Boolean, g As Graphics)
-        Dim m As Type = GetType(VelvaTia.frmLabelDesigner).Assembly.GetType("VelvaTia.modPrinting")
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
         Dim list As String() = Split(numbers, ",")
         modMain.PrintLabelName = label
         m.GetField("SampleList", flags).SetValue(Nothing, list)
@@ -120,8 +122,6 @@ Public Class LabelTests
         AddElement("Tube", "Code128", 8, 100, 8, 0, "B|2", "", "", "samplenumber")
         modADO.DoSql("update labelelements set rotation=90 where tag='B|1';", True)
         Dim sn As String = "S" & Format(NewSample("Demo", "IN"), "00000000")
-        Dim m As Type = GetType(VelvaTia.frmLabelDesigner).Assembly.GetType("VelvaTia.modPrinting")
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
         PrintedCodes("Tube", sn & ",", False)
         Dim bc As IDAutomation.Windows.Forms.LinearBarCode.Barcode = m.GetField("bc", flags).GetValue(Nothing)
         Assert.Equal(IDAutomation.Windows.Forms.LinearBarCode.Barcode.RotationAngles._0, bc.RotationAngle)
